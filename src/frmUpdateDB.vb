@@ -10,6 +10,7 @@ Public Class frmUpdateDB
         Dim strCurrentDate2k As String
         Dim strnumof2kdbMappings As String
         Dim PCurl As String
+        Me.ProgressBar1.Value = 0
         Try
             lblUpdating.Text = "Updating: Windows 2000 Database File"
             Me.Refresh()
@@ -27,7 +28,6 @@ Public Class frmUpdateDB
             If Trim(t2KDBDate) = Trim(strCurrentDate2k) Then
                 MsgBox("The Windows 2000 printer driver mappings database is up to date.", MsgBoxStyle.Information)
                 Me.Button1.Enabled = False
-                Module1.DBsUpdated = False
                 call2STreamKDB.Close()
                 call2KStreamReader.Close()
                 Exit Sub
@@ -129,6 +129,7 @@ Public Class frmUpdateDB
         Dim strCurrentDate2k3 As String
         Dim strNumOf2K3DBMappings As String
         Dim PCurl As String
+        Me.ProgressBar1.Value = 0
         Try
             lblUpdating.Text = "Updating: Windows Server 2003 Database File"
             Me.Refresh()
@@ -146,7 +147,6 @@ Public Class frmUpdateDB
             If Trim(t2KDBDate) = Trim(strCurrentDate2k3) Then
                 MsgBox("The Windows Server 2003 print driver mappings database is up to date.", MsgBoxStyle.Information)
                 Me.Button1.Enabled = False
-                Module1.DBsUpdated = False
                 call2KStreamReader.Close()
                 call2STreamKDB.Close()
                 Exit Sub
