@@ -79,6 +79,7 @@ Partial Public Class frmPCMain
                 ' excludes every RemovedPrintDrivers name on every platform.
                 CompareAllDrivers()
                 PresentWorkingDrivers()
+                CompareAndPresentDriverList()
                 HideProgressBarInfo()
                 lblConfiguredDriver.Text = ""
             End If

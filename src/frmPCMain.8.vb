@@ -180,6 +180,7 @@ Partial Public Class frmPCMain
 
             'Reload and show the working drivers
             PresentWorkingDrivers()
+            CompareAndPresentDriverList()
             HideProgressBarInfo()
 
             'Clear the configured driver text box to force all to reload
@@ -215,7 +216,6 @@ Partial Public Class frmPCMain
         LoadMFServersEventLogs()
         CompareAllDrivers()
         PresentWorkingDrivers()
-        ' Unlike the removed-printers path, this also rebuilds the failed printer driver list.
         CompareAndPresentDriverList()
         HideProgressBarInfo()
 
