@@ -104,7 +104,11 @@ Friend Module Ui
         Return form.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = text)
     End Function
 
+    ''' <summary>Each reply runs after the tick has returned (BeginInvoke), so the timer can answer a
+    ''' dialog that the reply itself opens. A form is answered once while it stays shown; Mono shows
+    ''' a file dialog's form again on the next ShowDialog.</summary>
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
+        Handled.RemoveWhere(Function(h) Not h.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Not f.Modal OrElse Handled.Contains(f) Then Continue For
             Dim msgText As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
@@ -113,10 +117,10 @@ Friend Module Ui
                 Messages.Add(CStr(msgText.GetValue(f)))
                 Dim reply As String = "OK"
                 If Replies.Count > 0 AndAlso TypeOf Replies.Peek() Is String Then reply = CStr(Replies.Dequeue())
-                Button(f, reply).PerformClick()
+                f.BeginInvoke(New Action(AddressOf Button(f, reply).PerformClick))
             ElseIf Replies.Count > 0 AndAlso TypeOf Replies.Peek() Is Action(Of Form) Then
                 Handled.Add(f)
-                CType(Replies.Dequeue(), Action(Of Form))(f)
+                f.BeginInvoke(CType(Replies.Dequeue(), Action(Of Form)), f)
             Else
                 ' A dialog no reply was queued for is closed after a few seconds, so a test fails
                 ' instead of hanging.
