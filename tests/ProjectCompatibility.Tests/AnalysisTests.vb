@@ -1,35 +1,6 @@
 Public Class AnalysisTests
     Private Shared ReadOnly Servers() As String = {"TSW2K01", "TSW2K301", "TSNT401"}
 
-    ''' <summary>Resets, clears EventLog\System and writes one N.log per event: "ID|driver|days
-    ''' ago" (no driver: "ID"), dated a day before the last run unless days are given.</summary>
-    Private Shared Sub WriteEvents(ParamArray events() As String)
-        Dim folder As String = Path.Combine(Ui.Folder, "EventLog", "System")
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
-        Directory.CreateDirectory(folder)
-        For i As Integer = 0 To events.Length - 1
-            Dim parts() As String = events(i).Split("|"c)
-            Dim message As String = "Auto-creation of the client printer failed."
-            If parts.Length > 1 Then message &= vbLf & "Printer driver: (" & parts(1) & ")"
-            Dim days As Integer = If(parts.Length > 2, CInt(parts(2)), 1)
-            File.WriteAllText(Path.Combine(folder, (i + 1) & ".log"),
-                "InstanceID: " & parts(0) & vbLf & "EntryType: 1" & vbLf & "Source: MetaFrame" & vbLf & "Category: 0" & vbLf &
-                "TimeGenerated: " & Now.AddDays(-days).ToString("yyyyMMddHHmmssfff") & vbLf & "ReplacementStrings: 1" & vbLf &
-                message & ChrW(0))
-        Next
-    End Sub
-
-    ''' <summary>Starts the main window on a configured farm and runs Start (its prompt gets OK).</summary>
-    Private Shared Function Analyse(ParamArray events() As String) As frmPCMain
-        Ui.Reset()
-        Ui.WriteIni(Servers)
-        WriteEvents(events)
-        Dim main As frmPCMain = Ui.StartMain()
-        main.cmdStart.PerformClick()
-        Ui.Pump()
-        Return main
-    End Function
-
     Private Shared Function Tree(ByVal main As frmPCMain) As String()
         Return main.TreeView1.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray()
     End Function
@@ -51,7 +22,7 @@ Public Class AnalysisTests
         ini(ini.Count - 1) = "0"
         ini.Add("Canon BJC-80")
         File.WriteAllLines(Path.Combine(Ui.Folder, "pcconfig.ini"), ini)
-        WriteEvents("1106|HP LaserJet 4L", "1107|HP LaserJet 1000", "1107|HP LaserJet 1000", "1103|Xerox DocuPrint N17",
+        Ui.WriteEvents("1106|HP LaserJet 4L", "1107|HP LaserJet 1000", "1107|HP LaserJet 1000", "1103|Xerox DocuPrint N17",
                     "1103|HP DeskJet 840C", "1106", "7036|Spooler Driver", "1106|Canon BJC-80", "1106|Samsung ML-1710 (PCL)")
         Dim main As frmPCMain = Ui.StartMain()
         main.cmdStart.PerformClick()
@@ -62,7 +33,7 @@ Public Class AnalysisTests
         Assert.StartsWith("1 of 5 ", main.sbarRight.Text)
         Assert.Equal("Reload", Trim(main.cmdStart.Text))
 
-        WriteEvents("1103|Lexmark Z12", "1106|HP LaserJet 4L")
+        Ui.WriteEvents("1103|Lexmark Z12", "1106|HP LaserJet 4L")
         Ui.Answer("OK")
         main.cmdStart.PerformClick()
         Ui.Pump()
@@ -74,7 +45,7 @@ Public Class AnalysisTests
     <Fact>
     Public Sub TreeNextAndBackShowPlatformConfiguredDriverAndTheSuggestionsOfThePlatformsDatabase()
         ' The 4050 mapping in the farm failed again after the last run, so it is listed with it.
-        Dim main As frmPCMain = Analyse("1106|HP LaserJet 4L", "1107|HP LaserJet 4050 Series PCL 6|-1",
+        Dim main As frmPCMain = Ui.Analyse(Servers, "1106|HP LaserJet 4L", "1107|HP LaserJet 4050 Series PCL 6|-1",
                                         "1107|HP LaserJet 1000", "1103|HP DeskJet 840C")
         Assert.Equal({"HP LaserJet 4L", "HP LaserJet 4050 Series PCL 6", "HP LaserJet 1000",
                       "HP LaserJet 4050 Series PCL 6", "HP LaserJet 1000", "HP DeskJet 840C"}, Tree(main))
@@ -105,7 +76,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub AddAndAddCustomStoreTheMappingInTheFarmMarkTheNodeAndAskBeforeOverriding()
-        Dim main As frmPCMain = Analyse("1107|HP LaserJet 1000", "1106|Samsung ML-1710 (PCL)")
+        Dim main As frmPCMain = Ui.Analyse(Servers, "1107|HP LaserJet 1000", "1106|Samsung ML-1710 (PCL)")
         Dim before As Integer = Mappings().Length
 
         main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(2)
@@ -139,7 +110,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub RemoveTakesADriverOffTheListAndTheRemovedPrintersDialogPutsItBack()
-        Dim main As frmPCMain = Analyse("1106|HP LaserJet 4L", "1106|Samsung ML-1710 (PCL)")
+        Dim main As frmPCMain = Ui.Analyse(Servers, "1106|HP LaserJet 4L", "1106|Samsung ML-1710 (PCL)")
         main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(0)
         main.cmdRemoveFromList.PerformClick()
         Assert.Equal("Printer Driver was removed successfully", Ui.Messages.Last())
@@ -164,7 +135,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub FileExportsHoldTheListsRowsAndTheFarmsMappingsOfEachPlatform()
-        Dim main As frmPCMain = Analyse("1106|HP LaserJet 4L", "1107|HP LaserJet 1000", "1103|HP DeskJet 840C")
+        Dim main As frmPCMain = Ui.Analyse(Servers, "1106|HP LaserJet 4L", "1107|HP LaserJet 1000", "1103|HP DeskJet 840C")
         main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(0)
         main.lstSuggestedDriver.SelectedIndex = 0
         Ui.Answer("OK")
@@ -173,8 +144,6 @@ Public Class AnalysisTests
         Dim export = Function(item As MenuItem, name As String) As String()
                          Dim file As String = Path.Combine(Ui.Folder, name)
                          IO.File.Delete(file)
-                         ' Mono reuses a dialog's form, which Ui answers once, so each export gets a new dialog.
-                         main.SaveFileDialog1 = New SaveFileDialog
                          Ui.Answer(Ui.FileDialogReply(main.SaveFileDialog1, file))
                          item.PerformClick()
                          Return IO.File.ReadAllLines(file)
@@ -200,7 +169,7 @@ Public Class AnalysisTests
 
     <Fact>
     Public Sub ExitAsksAndClosingSavesTheListThatTheNextStartShowsWithoutANewAnalysis()
-        Dim main As frmPCMain = Analyse("1106|HP LaserJet 4L", "1103|HP DeskJet 840C")
+        Dim main As frmPCMain = Ui.Analyse(Servers, "1106|HP LaserJet 4L", "1103|HP DeskJet 840C")
         ' OK on the menu ends the process (End), so only its question is answered here.
         Ui.Answer("Cancel")
         main.mnuPCMainFileExit.PerformClick()
@@ -223,7 +192,7 @@ Public Class AnalysisTests
         For i As Integer = 0 To 1
             File.WriteAllText(Path.Combine(Ui.Folder, saved(i)), contents(i))
         Next
-        WriteEvents()
+        Ui.WriteEvents()
         main = Ui.StartMain()
         Assert.Equal({"HP LaserJet 4L", "HP DeskJet 840C"}, Tree(main))
         Assert.StartsWith("1 of 2 ", main.sbarRight.Text)

@@ -122,13 +122,9 @@ Public Class FarmTests
         main.lstServers.Items(0).Selected = True
         Ui.Answer(CType(Sub(f As Form)
                             Dim add As frmEditDrvMapping = CType(f, frmEditDrvMapping)
-                            ' Clicked after the reply returns, so the message box it opens can
-                            ' be answered.
-                            add.BeginInvoke(Sub()
-                                                add.cmdDrvOK.PerformClick()
-                                                add.txtClientDrv.Text = "New Client"
-                                                add.cmdDrvOK.PerformClick()
-                                            End Sub)
+                            add.cmdDrvOK.PerformClick()
+                            add.txtClientDrv.Text = "New Client"
+                            add.cmdDrvOK.PerformClick()
                         End Sub, Action(Of Form)))
         main.ctxmnu4.PerformClick()
         Assert.Equal({"You are required to enter a Client driver name."}, Ui.Messages)

@@ -62,6 +62,35 @@ Friend Module Ui
         Return f
     End Function
 
+    ''' <summary>Clears EventLog\System and writes one N.log per event: "ID|driver|days
+    ''' ago" (no driver: "ID"), dated a day before the last run unless days are given.</summary>
+    Sub WriteEvents(ParamArray events() As String)
+        Dim logFolder As String = Path.Combine(Folder, "EventLog", "System")
+        If Directory.Exists(logFolder) Then Directory.Delete(logFolder, True)
+        Directory.CreateDirectory(logFolder)
+        For i As Integer = 0 To events.Length - 1
+            Dim parts() As String = events(i).Split("|"c)
+            Dim message As String = "Auto-creation of the client printer failed."
+            If parts.Length > 1 Then message &= vbLf & "Printer driver: (" & parts(1) & ")"
+            Dim days As Integer = If(parts.Length > 2, CInt(parts(2)), 1)
+            File.WriteAllText(Path.Combine(logFolder, (i + 1) & ".log"),
+                "InstanceID: " & parts(0) & vbLf & "EntryType: 1" & vbLf & "Source: MetaFrame" & vbLf & "Category: 0" & vbLf &
+                "TimeGenerated: " & Now.AddDays(-days).ToString("yyyyMMddHHmmssfff") & vbLf & "ReplacementStrings: 1" & vbLf &
+                message & ChrW(0))
+        Next
+    End Sub
+
+    ''' <summary>Starts the main window monitoring the servers, with these events in their log, and runs Start (its prompt gets OK).</summary>
+    Function Analyse(ByVal servers() As String, ParamArray events() As String) As frmPCMain
+        Reset()
+        WriteIni(servers)
+        WriteEvents(events)
+        Dim main As frmPCMain = StartMain()
+        main.cmdStart.PerformClick()
+        Pump()
+        Return main
+    End Function
+
     Sub Pump(Optional ByVal ms As Integer = 200)
         Dim until As Date = Now.AddMilliseconds(ms)
         Do
@@ -107,19 +136,23 @@ Friend Module Ui
     ''' <summary>Each reply runs after the tick has returned (BeginInvoke), so the timer can answer a
     ''' dialog that the reply itself opens. A form is answered once while it stays shown; Mono shows
     ''' a file dialog's form again on the next ShowDialog.</summary>
+    Private Sub Answered(ByVal f As Form)
+        Handled.Add(f)
+        AddHandler f.VisibleChanged, Sub() If Not f.Visible Then Handled.Remove(f)
+    End Sub
+
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Ticker.Tick
-        Handled.RemoveWhere(Function(h) Not h.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Not f.Modal OrElse Handled.Contains(f) Then Continue For
             Dim msgText As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
             If msgText IsNot Nothing Then
-                Handled.Add(f)
+                Answered(f)
                 Messages.Add(CStr(msgText.GetValue(f)))
                 Dim reply As String = "OK"
                 If Replies.Count > 0 AndAlso TypeOf Replies.Peek() Is String Then reply = CStr(Replies.Dequeue())
                 f.BeginInvoke(New Action(AddressOf Button(f, reply).PerformClick))
             ElseIf Replies.Count > 0 AndAlso TypeOf Replies.Peek() Is Action(Of Form) Then
-                Handled.Add(f)
+                Answered(f)
                 f.BeginInvoke(CType(Replies.Dequeue(), Action(Of Form)), f)
             Else
                 ' A dialog no reply was queued for is closed after a few seconds, so a test fails

@@ -70,35 +70,21 @@ Public Class UpdateTests
         Return lines.ToArray()
     End Function
 
-    ''' <summary>Starts the update server once, resets the program with one monitored server whose
+    ''' <summary>Starts the update server once, then the program with one monitored server whose
     ''' event log holds one failed driver, and runs the analysis.</summary>
     Private Shared Function Analysed(ByVal server As String, ByVal eventId As Integer, ByVal driver As String) As frmPCMain
         File.WriteAllText(Path.Combine(Www, "pc", "pcversion3.inf"), "3.1.1" & vbLf)
         If Not serverStarted Then UpdateServer.Server.Start(8086, Www)
         serverStarted = True
-        Dim log As String = Path.Combine(Environment.GetEnvironmentVariable("MONO_EVENTLOG_TYPE").Substring(6), "System")
-        For Each f As String In Directory.GetFiles(log, "*.log")
-            File.Delete(f)
-        Next
-        File.WriteAllText(Path.Combine(log, "1.log"), "InstanceID: " & eventId & vbLf & "EntryType: 1" & vbLf & "Source: MetaFrame" & vbLf & "Category: 0" & vbLf &
-                          "TimeGenerated: 20261201090000000" & vbLf & "ReplacementStrings: 1" & vbLf & "Auto-creation of the client printer failed." & vbLf & "Printer driver: (" & driver & ")" & Chr(0))
-        Ui.Reset()
-        Ui.WriteIni(server)
-        Dim main As frmPCMain = Ui.StartMain()
-        main.cmdStart.PerformClick()
-        Ui.Pump()
-        Return main
+        Return Ui.Analyse({server}, eventId & "|" & driver)
     End Function
 
-    ''' <summary>Presses Update and then Close once frmUpdateDB is up; the click runs from the
-    ''' dialog's own message loop so that its message boxes get answered.</summary>
+    ''' <summary>Presses Update and then Close once frmUpdateDB is up.</summary>
     Private Shared Function UpdateReply() As Action(Of Form)
         Return Sub(f As Form)
                    Dim u As frmUpdateDB = CType(f, frmUpdateDB)
-                   u.BeginInvoke(New MethodInvoker(Sub()
-                                                       u.Button1.PerformClick()
-                                                       u.cmdClose.PerformClick()
-                                                   End Sub))
+                   u.Button1.PerformClick()
+                   u.cmdClose.PerformClick()
                End Sub
     End Function
 
