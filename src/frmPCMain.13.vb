@@ -22,6 +22,7 @@ Partial Public Class frmPCMain
         SaveFileDialog1.InitialDirectory = Application.StartupPath
 
 
+        SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
 
         ' An empty FileName means no file was chosen, so nothing is written.
@@ -211,7 +212,8 @@ Partial Public Class frmPCMain
 
         End If
 
-        ' These controls are enabled whether or not the user clicked OK.
+        ' These controls are enabled whether or not the user clicked OK; SetButtons then sets Next
+        ' and Back by the index and disables the form when nothing is listed.
         lblFailedPrinter.Enabled = True
         lblPlatform.Enabled = True
         cmdNext.Enabled = True
@@ -223,6 +225,7 @@ Partial Public Class frmPCMain
         RadioButton2.Enabled = True
         cmdAddCustom.Enabled = True
         lblConfiguredDriver.Enabled = True
+        SetButtons()
 
         ' LastParseDate changes only after OK, so a cancel shows the previous time.
         sbarLeft.Text = "MetaFrame XP servers last analyzed on " & LastParseDate & "."
@@ -280,10 +283,10 @@ Partial Public Class frmPCMain
 
             NumberOfAllDrivers = 0
 
-            strData = Trim$(LineInput(intFileNum))
+            If Not EOF(intFileNum) Then strData = Trim$(LineInput(intFileNum))
 
-            ' "NeverRun" or an empty first line means nothing has been saved yet. Exit Sub still
-            ' passes through Finally, so the file is closed.
+            ' "NeverRun", an empty file or an empty first line means nothing has been saved yet. Exit
+            ' Sub still passes through Finally, so the file is closed.
             If strData = "NeverRun" Or strData = "" Then
                 'First time that user ever runs the program
                 Exit Sub

@@ -104,7 +104,7 @@ Partial Public Class frmPCMain
             End If
         End If
         If WorkingDrivers(WorkingDriversIndex, 2) = "2" Then
-            If cboNTCustomDriver.Text = "" Then
+            If Trim(cboNTCustomDriver.Text) = "" Then
                 MsgBox("Please enter a customer Printer Driver")
                 Exit Sub
             Else
@@ -113,7 +113,7 @@ Partial Public Class frmPCMain
         End If
 
         If WorkingDrivers(WorkingDriversIndex, 2) = "3" Then
-            If cbo2K3CustomDriver.Text = "" Then
+            If Trim(cbo2K3CustomDriver.Text) = "" Then
                 MsgBox("Please enter a customer Printer Driver")
                 Exit Sub
             Else

@@ -18,6 +18,7 @@ Partial Public Class frmPCMain
 		SaveFileDialog1.InitialDirectory = Application.StartupPath
 		
 		'Opens Common Save Dialog Box
+		SaveFileDialog1.FileName = ""
 		SaveFileDialog1.ShowDialog()
 		
 		'Only saves when the SaveFileDialog1.FileName variable contains a value
@@ -111,6 +112,7 @@ Partial Public Class frmPCMain
 		SaveFileDialog1.InitialDirectory = Application.StartupPath
 		
 		'Opens Common Save Dialog Box
+		SaveFileDialog1.FileName = ""
 		SaveFileDialog1.ShowDialog()
 		
 		'Only saves when the SaveFileDialog1.FileName variable contains a value

@@ -25,12 +25,18 @@ Public Class AnalysisTests
         Ui.WriteEvents("1106|HP LaserJet 4L", "1107|HP LaserJet 1000", "1107|HP LaserJet 1000", "1103|Xerox DocuPrint N17",
                     "1103|HP DeskJet 840C", "1106", "7036|Spooler Driver", "1106|Canon BJC-80", "1106|Samsung ML-1710 (PCL)")
         Dim main As frmPCMain = Ui.StartMain()
+        Ui.Answer("Cancel")
+        main.cmdStart.PerformClick()
+        Assert.False(main.cmdNext.Enabled)
+        Assert.False(main.cmdBack.Enabled)
         main.cmdStart.PerformClick()
         Ui.Pump()
 
         Assert.Equal("PRINTFARM", main.TreeView1.Nodes(0).Text)
         Assert.Equal({"HP LaserJet 4L", "HP LaserJet 1000", "Samsung ML-1710 (PCL)", "HP LaserJet 1000", "HP DeskJet 840C"}, Tree(main))
         Assert.StartsWith("1 of 5 ", main.sbarRight.Text)
+        Assert.False(main.cmdBack.Enabled)
+        Assert.True(main.cmdNext.Enabled)
         Assert.Equal("Reload", Trim(main.cmdStart.Text))
 
         Ui.WriteEvents("1103|Lexmark Z12", "1106|HP LaserJet 4L")
@@ -95,6 +101,11 @@ Public Class AnalysisTests
         Assert.Equal("This Printer Driver already has a mapping. Are you sure you want to override?", Ui.Messages.Last())
         Assert.Contains("HP LaserJet 1000=HP LaserJet 4=3", Mappings())
         Assert.DoesNotContain("HP LaserJet 1000=HP LaserJet 1100=3", Mappings())
+        main.cbo2K3CustomDriver.Text = "   "
+        main.cmdAddCustom.PerformClick()
+        Assert.Equal("Please enter a customer Printer Driver", Ui.Messages.Last())
+        Assert.Contains("HP LaserJet 1000=HP LaserJet 4=3", Mappings())
+        Ui.Messages.Clear()
 
         main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(1)
         main.RadioButton2.Checked = True
@@ -157,6 +168,12 @@ Public Class AnalysisTests
         Assert.Equal(w2k + 2, Array.IndexOf(ima, """HP LaserJet 4L"" = ""HP LaserJet 4"""))
         Assert.Equal(w2k3 + 2, Array.IndexOf(ima, """HP LaserJet 4050 Series PCL 6"" = ""HP LaserJet 4000 Series PCL6"""))
         Assert.DoesNotContain(ima, Function(l) l.Contains("DeskJet 840C"))
+        ' A cancelled export writes nothing, not even over the file saved last.
+        For Each item As MenuItem In {main.mnuSaveAsTSEWTSUPRN, main.mnuSaveAs2KWTSUPRN, main.mnuSaveAs2K3WTSUPRN}
+            Ui.Answer(CType(Sub(f As Form) CType(f.CancelButton, Button).PerformClick(), Action(Of Form)))
+            item.PerformClick()
+            Assert.Equal(ima, File.ReadAllLines(Path.Combine(Ui.Folder, "ima.txt")))
+        Next
 
         Dim tse As String() = export(main.mnuSaveAsTSEWTSUPRN, "tse.inf")
         Assert.Equal({";""HP DeskJet 840C"" = """"", """Xerox DocuPrint N17"" = ""HP LaserJet 5Si"""}, tse.SkipWhile(Function(l) l <> "[ClientPrinters]").Skip(2).ToArray())

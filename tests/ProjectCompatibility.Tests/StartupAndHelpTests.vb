@@ -36,16 +36,25 @@ Public Class StartupAndHelpTests
         Assert.Equal("MetaFrame XP server's Event Log analysis needed, press Start.", main.sbarLeft.Text)
         Assert.Equal("0 of 0 Failed Printer Drivers", main.sbarRight.Text)
 
+        ' A Start that finds no failed drivers leaves nothing to save; the next start takes the
+        ' empty save as nothing saved yet.
+        Ui.WriteEvents()
+        main.cmdStart.PerformClick()
+        Ui.Pump()
+        Ui.Messages.Clear()
         ' Closing saves pcconfig.ini; the next start reads it back without opening Options.
         File.Delete(Path.Combine(Ui.Folder, "pcconfig.ini"))
         Ui.Answer("OK")
         main.Close()
         Ui.Pump()
+        Assert.Equal("", File.ReadAllText(Path.Combine(Ui.Folder, "PCSaveData.pc")))
         Module1.NumberOfMFServers = -1
         Array.Clear(Module1.pubMFServerName, 0, 2)
         Module1.PCDriverDBFilename2K3 = Nothing
-        Ui.StartMain()
+        main = Ui.StartMain()
         Assert.Equal({Confirm}, Ui.Messages)
+        Assert.Equal("0 of 0 Failed Printer Drivers", main.sbarRight.Text)
+        Assert.Equal(0, main.TreeView1.Nodes.Count)
         Assert.Equal({"TSW2K01", "TSNT401"}, {Module1.pubMFServerName(0), Module1.pubMFServerName(1)})
         Assert.Equal(1, Module1.NumberOfMFServers)
         Assert.Equal(Path.Combine(Ui.Folder, "PC Driver Database for Windows Server 2003.db"), Module1.PCDriverDBFilename2K3)
