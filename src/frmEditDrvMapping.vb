@@ -42,10 +42,7 @@ Public Class frmEditDrvMapping
 
     Private Sub AddMappingToIMA(ByVal ClientDriverName As String, ByVal ServerDriverName As String, ByVal ServerPlatform As String)
 
-        ' Any failing call is skipped and no error reaches the caller, so a failed save looks the
-        ' same as a good one.
-        On Error Resume Next
-
+        ' A failing call raises its error to cmdDrvOK, which reports it and keeps the form open.
         Dim objMapping As IMetaFramePrinterDriverMapping
         Dim objMF As MetaFrameCOM.MetaFrameFarm
         Dim objWinFarm As IMetaFrameWinFarm3
@@ -109,6 +106,7 @@ Public Class frmEditDrvMapping
 
         Dim nextMappingLine, nextCandidate As String
         Dim i As Short
+        On Error GoTo SaveFailed
 
         ' Only an empty box is rejected here.
         If txtClientDrv.Text = "" Then
@@ -131,9 +129,9 @@ Public Class frmEditDrvMapping
             nextMappingLine = IMAMappings(i, 0) & " = " & IMAMappings(i, 1)
             If nextMappingLine = nextCandidate Then
                 If lblPlatform.Text = "Windows 2000" Then
-                    ' The mapping being edited is deleted before the new one is added, so both
-                    ' never exist at once.
-                    DeleteIMAMapping(Trim(ClientEdit), Trim(ServerEdit), 1)
+                    ' The matching mapping is deleted for this platform before it is added, so it
+                    ' is never stored twice.
+                    DeleteIMAMapping(Trim(txtClientDrv.Text), Trim(txtServerDrv.Text), 1)
                     AddMappingToIMA(Trim(txtClientDrv.Text), Trim(txtServerDrv.Text), 1)
                     ' Stores the untrimmed text, unlike the values sent to the farm.
                     ClientEdit = txtClientDrv.Text
@@ -141,8 +139,8 @@ Public Class frmEditDrvMapping
                     IMAMappingChangeFlag = True
                     Me.Close()
                 Else
-                    DeleteIMAMapping(Trim(ClientEdit), Trim(ServerEdit), 2)
-                    AddMappingToIMA(Trim(txtClientDrv.Text), Trim(txtServerDrv.Text), 2)
+                    DeleteIMAMapping(Trim(txtClientDrv.Text), Trim(txtServerDrv.Text), IIf(lblPlatform.Text = "Windows Server 2003", 3, 2))
+                    AddMappingToIMA(Trim(txtClientDrv.Text), Trim(txtServerDrv.Text), IIf(lblPlatform.Text = "Windows Server 2003", 3, 2))
                     ClientEdit = txtClientDrv.Text
                     ServerEdit = txtServerDrv.Text
                     IMAMappingChangeFlag = True
@@ -166,6 +164,10 @@ Public Class frmEditDrvMapping
         End If
 
         Me.Close()
+        Exit Sub
+
+SaveFailed:
+        MsgBox("Error contacting MFCOM Server", MsgBoxStyle.Critical)
 
     End Sub
 

@@ -46,8 +46,7 @@ Public Class frmEditMapping
     Private Sub AddMappingToIMA(ByVal ClientDriverName As String, ByVal ServerDriverName As String, ByVal ServerPlatform As String)
         Dim oPrinterDrvMap As MetaFrameCOM.IMetaFramePrinterDriverMapping
 
-        ' Any failure here is ignored, and the caller is never told whether the mapping was saved.
-        On Error Resume Next
+        ' A failure here raises its error to cmdOK, which reports it and keeps the form open.
         Dim oFarm As New MetaFrameCOM.MetaFrameFarm
         oFarm.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinFarmObject)
         Dim farmObj As MetaFrameCOM.IMetaFrameWinFarm3 = oFarm.WinFarmObject
@@ -71,9 +70,9 @@ Public Class frmEditMapping
 
         Dim enumMapping As System.Collections.IEnumerator
         enumMapping = farmObj.PrinterDriverMappings.GetEnumerator
-        ' After this loop oPrinterDrvMap holds the last mapping enumerated. With no mappings it
-        ' stays Nothing, and the calls below fail silently.
-        While enumMapping.MoveNext
+        ' After this loop oPrinterDrvMap holds the last mapping enumerated. With no mappings, or no
+        ' farm to enumerate, it stays Nothing, and the calls below fail silently.
+        While enumMapping IsNot Nothing AndAlso enumMapping.MoveNext
             oPrinterDrvMap = enumMapping.Current
         End While
 
@@ -121,6 +120,7 @@ Public Class frmEditMapping
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         Dim i As Short
+        On Error GoTo SaveFailed
 
         ' The platform code passed to the farm is 1 for Windows 2000, 3 for Windows Server 2003
         ' and 2 otherwise. The old mapping is deleted before the new one is added.
@@ -185,6 +185,10 @@ Public Class frmEditMapping
         End If
 
         Me.Close()
+        Exit Sub
+
+SaveFailed:
+        MsgBox("Error contacting MFCOM Server", MsgBoxStyle.Critical)
     End Sub
 
 End Class

@@ -53,14 +53,14 @@ Partial Public Class frmPCMain
                 NewCounter = 0
 
                 FoundFlag = False
-                ' Compacts IMAMappings in place. Rows whose key differs from the selected row are
-                ' copied down to slot NewCounter. The selected list row index is also used as the
-                ' array row, so ListView2 and IMAMappings must stay in the same order, as
-                ' fromPDLMainLoad builds them.
+                ' Compacts IMAMappings in place. Every row but the selected one is copied down to
+                ' slot NewCounter. The selected list row index is also used as the array row, so
+                ' ListView2 and IMAMappings must stay in the same order, as fromPDLMainLoad builds
+                ' them.
                 For Counter2 = 0 To NumberOfIMAMappings
-                    ' Rows are matched on the client name joined to the server name. The platform
-                    ' column is not part of the key.
-                    If IMAMappings(Counter2, 0) & IMAMappings(Counter2, 1) <> IMAMappings(Counter1, 0) & IMAMappings(Counter1, 1) Then
+                    ' Only the selected row goes: the same names on another platform are another
+                    ' mapping, which stays in the farm and in the list.
+                    If Counter2 <> Counter1 Then
                         IMAMappings(NewCounter, 0) = IMAMappings(Counter2, 0)
                         IMAMappings(NewCounter, 1) = IMAMappings(Counter2, 1)
                         IMAMappings(NewCounter, 2) = IMAMappings(Counter2, 2)
@@ -113,19 +113,21 @@ Partial Public Class frmPCMain
             Dim FoundFlag As Boolean
             Dim Counter1 As Short
             Dim TempClientDriver As String
+            Dim RowTag As Short
 
             ' The selection is read before the prompt. With no selection, the empty Catch skips
             ' both the prompt and the button refresh.
             ItemCounter = ListViewSessionMappings.SelectedIndices.Item(0)
             ClientDriver = ListViewSessionMappings.Items.Item(ItemCounter).Text
             TempClientDriver = ListViewSessionMappings.Items.Item(ItemCounter).SubItems.Item(1).Text
+            RowTag = ListViewSessionMappings.Items.Item(ItemCounter).Tag
             If MsgBox("Are you sure you to remove the selected Driver from the IMA?", MsgBoxStyle.OKCancel) = MsgBoxResult.Ok = True Then
                 FoundFlag = False
-                ' Every WorkingDrivers row with the selected client name is cleared and deleted
-                ' from the store, not just the row behind the selected list item. Only the first
-                ' match removes the list row.
+                ' Only the WorkingDrivers row behind the selected list item (its Tag) is cleared
+                ' and deleted from the store; a row of the same client driver on another platform
+                ' is another mapping.
                 For Counter1 = 0 To NumberOfWorkingDrivers
-                    If WorkingDrivers(Counter1, 0) = ClientDriver Then
+                    If Counter1 = RowTag Then
                         ChangeFlag = True
                         WorkingDrivers(Counter1, 1) = ""
                         ' Column 4 holds the matching AllDrivers row index as a string, so each
@@ -172,6 +174,7 @@ Partial Public Class frmPCMain
         ServerEdit = ListView2.Items.Item(Item).SubItems.Item(1).Text
         PlatformEdit = ListView2.Items.Item(Item).SubItems.Item(2).Text
         EditForm.ShowDialog()
+        EditForm.Dispose()
         ' The edited values are written back without a ChangeFlag check. Only columns 0 and 1 of
         ' IMAMappings are updated, and column 2 keeps its numeric platform code.
         ListView2.Items.Item(Item).Text = ClientEdit
@@ -196,6 +199,7 @@ Partial Public Class frmPCMain
         PlatformEdit = ListViewSessionMappings.Items.Item(Item).SubItems.Item(2).Text
 
         EditForm.ShowDialog()
+        EditForm.Dispose()
         ' Session edits are applied only while ChangeFlag is True. fromPDLMainLoad clears the
         ' flag, and the delete handlers set it.
         If ChangeFlag = True Then
@@ -224,6 +228,7 @@ Partial Public Class frmPCMain
         PlatformEdit = ListView2.Items.Item(Item).SubItems.Item(2).Text
 
         EditForm.ShowDialog()
+        EditForm.Dispose()
         ListView2.Items.Item(Item).Text = ClientEdit
         ListView2.Items.Item(Item).SubItems.Item(1).Text = ServerEdit
         ListView2.Items.Item(Item).SubItems.Item(2).Text = PlatformEdit
@@ -243,6 +248,7 @@ Partial Public Class frmPCMain
         PlatformEdit = ListViewSessionMappings.Items.Item(Item).SubItems.Item(2).Text
 
         EditForm.ShowDialog()
+        EditForm.Dispose()
         If ChangeFlag = True Then
             ListViewSessionMappings.Items.Item(Item).Text = ClientEdit
             ListViewSessionMappings.Items.Item(Item).SubItems.Item(1).Text = ServerEdit
@@ -355,6 +361,7 @@ Partial Public Class frmPCMain
         Dim DriverAttrib As Object
         DriverAttrib = regPrint.GetValue("Provider")
         regPrint.Close()
+        regLMKey.Close()
         If DriverAttrib = "Microsoft Windows 2000" Then
             GetDriverVersion3 = True
         Else
@@ -375,6 +382,7 @@ Partial Public Class frmPCMain
         Dim DriverAttrib As Object
         DriverAttrib = regPrint.GetValue("Provider")
         regPrint.Close()
+        regLMKey.Close()
         If DriverAttrib = "Microsoft Windows 2000" Then
             GetDriverVersion2 = True
         Else
@@ -581,7 +589,7 @@ Partial Public Class frmPCMain
 
             Me.lblNumOfServers.Text = CStr(ServerDriverCount) & " Servers contain this driver"
             HideProgressBarInfo()
-            CursorDefault()
         End If
+        CursorDefault()
     End Sub
 End Class

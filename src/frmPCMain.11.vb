@@ -45,6 +45,7 @@ Partial Public Class frmPCMain
         Me.txtDrvVersion.Text = key.GetValue("Version")
         Me.txtDrvProvider.Text = key.GetValue("Provider")
         key.Close()
+        basereg.Close()
 
     End Sub
     Private Sub LoadTSEDriverDetails(ByVal servername As String, ByVal drivername As String)
@@ -70,6 +71,7 @@ Partial Public Class frmPCMain
         Me.txtTSEMonitor.Text = key.GetValue("Monitor")
         Me.txtTSEVersion.Text = key.GetValue("Version")
         key.Close()
+        basereg.Close()
     End Sub
 
     Private Sub ctxmnu2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ctxmnu2.Click
@@ -141,6 +143,7 @@ Partial Public Class frmPCMain
         ServerEdit = ListView1.Items(drivertoedit).Text
         PlatformEdit = ListView1.Items(drivertoedit).SubItems(1).Text
         driverdlg.ShowDialog()
+        driverdlg.Dispose()
 
     End Sub
 
@@ -222,6 +225,7 @@ Partial Public Class frmPCMain
         ServerEdit = ListView1.Items(drivertoedit).Text
         PlatformEdit = ListView1.Items(drivertoedit).SubItems(1).Text
         driverdlg.ShowDialog()
+        driverdlg.Dispose()
 
 
     End Sub
@@ -306,6 +310,7 @@ Partial Public Class frmPCMain
         key = basereg.OpenSubKey("SOFTWARE\Citrix\UniversalPrintDrivers", True)
         key.SetValue("Driver List", RegVal)
         key.Close()
+        basereg.Close()
     End Sub
 
     Private Sub cmdSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveSettings.Click
@@ -386,6 +391,7 @@ Partial Public Class frmPCMain
                 regHLM.SetValue("PCTest", "test")
                 regHLM.DeleteValue("PCTest")
                 regHLM.Close()
+                regBase.Close()
             Catch
                 MsgBox(Err.Description, 0)
                 errorFound = True
@@ -399,6 +405,7 @@ Partial Public Class frmPCMain
                 ' only when the remote open or OpenSubKey fails.
                 regHLM.GetValue("PCTest")
                 regHLM.Close()
+                regBase.Close()
             Catch
                 VB.MsgBox(Err.Description)
                 errorFound = True

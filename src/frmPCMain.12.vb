@@ -83,11 +83,11 @@ Partial Public Class frmPCMain
 
                                     If strUPD2 = "" And strUPD1 <> "" Then strTempUPDs = strUPD1 & ";" & "PS"
 
-                                    ' Neither box checked leaves only "PS", which is reported
-                                    ' below as an invalid choice.
+                                    ' Neither box checked leaves only "PS", which is not written
+                                    ' and is reported below as an invalid choice.
                                     If strUPD1 = "" And strUPD2 = "" Then strTempUPDs = "PS"
 
-                                    SetUPDSettings(strServername, strTempUPDs)
+                                    If strTempUPDs <> "PS" Then SetUPDSettings(strServername, strTempUPDs)
 
                                 End If
 
@@ -120,7 +120,7 @@ Partial Public Class frmPCMain
 
                                 ' Any exception raised inside the Try, including one from
                                 ' SetUPDSettings, ends up here.
-                                MsgBox("Error - Please select a server to configure", MsgBoxStyle.OKOnly + MsgBoxStyle.Critical)
+                                MsgBox("Error - Could not configure " & strServername & ": " & Err.Message, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical)
 
                             End Try
 
@@ -187,7 +187,7 @@ Partial Public Class frmPCMain
 
                                     If strUPD1 = "" And strUPD2 = "" Then strTempUPDs = "PS"
 
-                                    SetUPDSettings(strServername, strTempUPDs)
+                                    If strTempUPDs <> "PS" Then SetUPDSettings(strServername, strTempUPDs)
 
                                 End If
 
@@ -212,7 +212,7 @@ Partial Public Class frmPCMain
 
                             Catch Err As Exception
 
-                                MsgBox("Error - Please select a server to configure", MsgBoxStyle.OKOnly + MsgBoxStyle.Critical)
+                                MsgBox("Error - Could not configure " & strServername & ": " & Err.Message, MsgBoxStyle.OKOnly + MsgBoxStyle.Critical)
 
                             End Try
 
@@ -238,6 +238,13 @@ Partial Public Class frmPCMain
 
                 'If user wants to reconfigure a single server
             Else
+
+                ' The label keeps a server name after the list is deselected, so nothing is
+                ' changed until a row is selected.
+                If lstUPDServerValues.SelectedIndices.Count = 0 Then
+                    MsgBox("Error - Please select a server to configure", MsgBoxStyle.OKOnly + MsgBoxStyle.Critical)
+                    Exit Sub
+                End If
 
                 'If the user wants to enable UPD
                 If rdoEnableUPD.Checked Then
@@ -267,14 +274,13 @@ Partial Public Class frmPCMain
                             If strUPD1 = "" And strUPD2 = "" Then strTempUPDs = "PS"
 
                             ' The single-server path addresses the server by the name shown in the
-                            ' label, not by the list row.
-                            SetUPDSettings(lblSelectedServer.Text, strTempUPDs)
+                            ' label, not by the list row. "PS" alone is not written.
+                            If strTempUPDs <> "PS" Then SetUPDSettings(lblSelectedServer.Text, strTempUPDs)
 
                         End If
 
                         Dim intFR As Short
-                        ' SelectedIndices(0) throws when no row is selected, and the Catch below
-                        ' handles it.
+                        ' A row is selected, as checked above.
                         intFR = lstUPDServerValues.SelectedIndices(0)
 
                         If strTempUPDs = "PCL4;PS" Then
@@ -471,6 +477,9 @@ Partial Public Class frmPCMain
         End If
 
         If chkAllFR3Servers.Checked Then
+
+            Label13.Enabled = True
+            chkUPD2.Enabled = True
 
         End If
 

@@ -152,6 +152,7 @@ Partial Public Class frmPCMain
                         Dim val As Object = RegistryKey2.GetValue("Driver List")
 
                         RegistryKey2.Close()
+                        RegistryKey1.Close()
 
                         ' Matches are exact, so token order counts; both orders of PCL4 and PCL5c
                         ' are listed, and any other list leaves the column empty.

@@ -69,6 +69,7 @@ Partial Public Class frmPCMain
 
         Catch ex As Exception
             MsgBox("Error Opening File - ntprinters.pc", 16)
+            HideProgressBarInfo()
             Exit Sub
         Finally
             FileClose(MyNTFileHandle)
@@ -412,6 +413,18 @@ Partial Public Class frmPCMain
 
             End If
 
+            ' The mapping is saved before the arrays and tree show it. A failed save is reported
+            ' and leaves the row as it was; the label then still shows column 1, the old driver.
+            Try
+                AddMappingToIMA(lblFailedPrinter.Text, lstSuggestedDriver.SelectedItem, WorkingDrivers(WorkingDriversIndex, 2))
+            Catch
+                MsgBox("Error contacting MFCOM Server", MsgBoxStyle.Critical)
+                Exit Sub
+            Finally
+                lblConfiguredDriver.Text = WorkingDrivers(WorkingDriversIndex, 1)
+
+            End Try
+
             AllMappedDrivers = AllMappedDrivers + 1
 
             lblConfiguredDriver.Text = lstSuggestedDriver.SelectedItem
@@ -426,16 +439,6 @@ Partial Public Class frmPCMain
             TreeView1.Nodes(0).Nodes(WorkingDriversIndex).ImageIndex = 2
             TreeView1.Nodes(0).Nodes(WorkingDriversIndex).SelectedImageIndex = 2
 
-
-            ' The arrays and tree already show the new mapping before the save. A failed save is
-            ' swallowed, so the label still shows column 1, the new driver.
-            Try
-                AddMappingToIMA(lblFailedPrinter.Text, lstSuggestedDriver.SelectedItem, WorkingDrivers(WorkingDriversIndex, 2))
-            Catch
-            Finally
-                lblConfiguredDriver.Text = WorkingDrivers(WorkingDriversIndex, 1)
-
-            End Try
         End If
 
     End Sub

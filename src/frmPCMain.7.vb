@@ -137,6 +137,14 @@ Partial Public Class frmPCMain
                 DeleteIMAMapping(WorkingDrivers(WorkingDriversIndex, 0), WorkingDrivers(WorkingDriversIndex, 1), WorkingDrivers(WorkingDriversIndex, 2))
             End If
 
+            ' Saved first, so a failed save leaves the row, tree and count as they were.
+            Try
+                AddMappingToIMA(lblFailedPrinter.Text, Destination_Driver, WorkingDrivers(WorkingDriversIndex, 2))
+            Catch
+                MsgBox("Error contacting MFCOM Server", MsgBoxStyle.Critical)
+                Exit Sub
+            End Try
+
             lblConfiguredDriver.Text = Destination_Driver
             WorkingDrivers(WorkingDriversIndex, 1) = Destination_Driver
             ' Column 4 holds the driver's row number in AllDrivers. Writing the change there as
@@ -146,12 +154,6 @@ Partial Public Class frmPCMain
             ' while column 1 is non-empty.
             WorkingDrivers(WorkingDriversIndex, 3) = "2"
             AllDrivers(CType(WorkingDrivers(WorkingDriversIndex, 4), Integer), 3) = "2"
-
-            Try
-                AddMappingToIMA(lblFailedPrinter.Text, Destination_Driver, WorkingDrivers(WorkingDriversIndex, 2))
-            Catch
-                MsgBox("Error Opening File, please verify you have access to the local drive", MsgBoxStyle.Critical)
-            End Try
 
             cbo2KCustomDriver.Text = ""
             cboNTCustomDriver.Text = ""
@@ -324,7 +326,7 @@ Partial Public Class frmPCMain
                             AllDrivers(NumberOfAllDrivers, 2) = CType(Win_Server_Version, String)
                             AllDrivers(NumberOfAllDrivers, 4) = CType(NumberOfAllDrivers, String)
                             AllDrivers(NumberOfAllDrivers, 5) = CType(objSTCMOEventLogEntry.TimeGenerated, String)
-                            AllDrivers(NumberOfAllDrivers, 6) = AllDrivers(NumberOfAllDrivers, 6) & ";" & objSTCMOEventLogEntry.MachineName
+                            AllDrivers(NumberOfAllDrivers, 6) = ";" & objSTCMOEventLogEntry.MachineName
                             ' An empty driver name is rolled back, so the next new driver reuses
                             ' and overwrites this slot.
                             If Trim(AllDrivers(NumberOfAllDrivers, 0)) = "" Then

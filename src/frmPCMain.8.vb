@@ -40,8 +40,7 @@ Partial Public Class frmPCMain
 
             'Reset number of drivers
             NumberOfAllDrivers = -1
-            ' A count of -1 makes the loops over WorkingDrivers run zero times: "0 To -1" in the
-            ' mapping report and "0 To -2" in the summary.
+            ' A count of -1 makes the loops over WorkingDrivers ("0 To -1") run zero times.
             NumberOfWorkingDrivers = -1
 
             'Disable items out of the Problem Printer data tab of the PC main screen
@@ -112,7 +111,7 @@ Partial Public Class frmPCMain
             PrintLine(ErrNum, "")
             PrintLine(ErrNum, "")
 
-            PrintLine(ErrNum, "Project Compatibility found " & NumberOfWorkingDrivers & " failed autocreated printers in the " & MFFarmName & " farm")
+            PrintLine(ErrNum, "Project Compatibility found " & NumberOfWorkingDrivers + 1 & " failed autocreated printers in the " & MFFarmName & " farm")
             PrintLine(ErrNum, "====================================================================================================")
             PrintLine(ErrNum, "")
             PrintLine(ErrNum, "")
@@ -122,7 +121,7 @@ Partial Public Class frmPCMain
             PrintLine(ErrNum, "")
 
             'Present the driver availablity information of the selected farm
-            For i = 0 To NumberOfWorkingDrivers - 1
+            For i = 0 To NumberOfWorkingDrivers
                 ' An entry whose target driver is blank or only spaces is still written, with a
                 ' leading semicolon like the timestamp line.
                 If Trim(WorkingDrivers(i, 1)) = "" Then
@@ -185,6 +184,7 @@ Partial Public Class frmPCMain
 
             'Clear the configured driver text box to force all to reload
             lblConfiguredDriver.Text = ""
+            ChangeFlag = False
         Else
             ChangeFlag = False
         End If

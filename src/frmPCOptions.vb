@@ -105,8 +105,8 @@ Public Class frmPCOptions
         Me.OpenFileDialogOptions.Filter = "DB files (*.db)|*.db"
         ' Cleared first so a cancelled dialog leaves the text box unchanged.
         Me.OpenFileDialogOptions.FileName = ""
-        Me.OpenFileDialogOptions.ShowDialog()
         Me.OpenFileDialogOptions.InitialDirectory = System.Windows.Forms.Application.StartupPath
+        Me.OpenFileDialogOptions.ShowDialog()
         If Me.OpenFileDialogOptions.FileName <> "" Then
             txtWtsuprnFileName2K.Text = Trim(OpenFileDialogOptions.FileName)
         End If
@@ -116,8 +116,8 @@ Public Class frmPCOptions
     Private Sub cmdBrowseTSE_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdBrowseTSE.Click
         Me.OpenFileDialogOptions.Filter = "DB files (*.db)|*.db"
         Me.OpenFileDialogOptions.FileName = ""
-        Me.OpenFileDialogOptions.ShowDialog()
         Me.OpenFileDialogOptions.InitialDirectory = System.Windows.Forms.Application.StartupPath & "\Databases\"
+        Me.OpenFileDialogOptions.ShowDialog()
         If Me.OpenFileDialogOptions.FileName <> "" Then
             txtWtsuprnFileNameTSE.Text = Trim(OpenFileDialogOptions.FileName)
         End If
@@ -127,8 +127,8 @@ Public Class frmPCOptions
     Private Sub cmdBrowse2K3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdBrowse2K3.Click
         Me.OpenFileDialogOptions.Filter = "DB files (*.db)|*.db"
         Me.OpenFileDialogOptions.FileName = ""
-        Me.OpenFileDialogOptions.ShowDialog()
         Me.OpenFileDialogOptions.InitialDirectory = System.Windows.Forms.Application.StartupPath & "\Databases\"
+        Me.OpenFileDialogOptions.ShowDialog()
         If Me.OpenFileDialogOptions.FileName <> "" Then
             txtWtsuprnFileName2K3.Text = Trim(OpenFileDialogOptions.FileName)
         End If

@@ -40,7 +40,7 @@ Public Class frmUpdateDB
             PrintLine(File, strnumof2kdbMappings)
             PrintLine(File, t2KDBDate)
             strStreamrec = call2KStreamReader.ReadLine
-            Do While strStreamrec.Length > 0
+            Do While Len(strStreamrec) > 0
                 Me.ProgressBar1.Value = Me.ProgressBar1.Value + 1
                 PrintLine(File, strStreamrec)
                 strStreamrec = call2KStreamReader.ReadLine
@@ -48,11 +48,10 @@ Public Class frmUpdateDB
             call2STreamKDB.Close()
             call2KStreamReader.Close()
         Catch ex As Exception
-            If Err.Number = 5 Or Err.Number = 91 Then
-
-            Else
-                MsgBox("update2k database Error: " & Err.Description)
-            End If
+            ' Any error leaves the file partial, so it is reported and no success is claimed.
+            MsgBox("update2k database Error: " & Err.Description)
+            Module1.AllDBsUpdated = False
+            Exit Sub
         Finally
             FileClose(File)
         End Try
@@ -101,7 +100,7 @@ Public Class frmUpdateDB
             PrintLine(File, Me.lblNumOfTSEMappingsInDB.Text)
             PrintLine(File, strStreamrec)
             strStreamrec = call2KStreamReader.ReadLine
-            Do While strStreamrec.Length > 0
+            Do While Len(strStreamrec) > 0
                 Me.ProgressBar1.Value = Me.ProgressBar1.Value + 1
                 PrintLine(File, strStreamrec)
                 strStreamrec = call2KStreamReader.ReadLine
@@ -109,10 +108,9 @@ Public Class frmUpdateDB
             call2STreamKDB.Close()
             call2KStreamReader.Close()
         Catch ex As Exception
-            If Err.Number = 5 Or Err.Number = 91 Then
-            Else
-                MsgBox("Error: " & Err.Number)
-            End If
+            MsgBox("Error: " & Err.Number)
+            Module1.AllDBsUpdated = False
+            Exit Sub
         Finally
             FileClose(File)
         End Try
@@ -159,7 +157,7 @@ Public Class frmUpdateDB
             PrintLine(File, lblNumOf2K3MappingsInDB.Text)
             PrintLine(File, t2KDBDate)
             strStreamrec = call2KStreamReader.ReadLine
-            Do While strStreamrec.Length > 0
+            Do While Len(strStreamrec) > 0
                 Me.ProgressBar1.Value = Me.ProgressBar1.Value + 1
                 PrintLine(File, strStreamrec)
                 strStreamrec = call2KStreamReader.ReadLine
@@ -167,10 +165,9 @@ Public Class frmUpdateDB
             call2KStreamReader.Close()
             call2STreamKDB.Close()
         Catch ex As Exception
-            If Err.Number = 5 Or Err.Number = 91 Then
-            Else
-                MsgBox("Error: " & Err.Description)
-            End If
+            MsgBox("Error: " & Err.Description)
+            Module1.AllDBsUpdated = False
+            Exit Sub
         Finally
             FileClose(File)
         End Try

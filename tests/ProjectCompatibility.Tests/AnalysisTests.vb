@@ -105,6 +105,17 @@ Public Class AnalysisTests
         main.cmdAddCustom.PerformClick()
         Assert.Equal("Please enter a customer Printer Driver", Ui.Messages.Last())
         Assert.Contains("HP LaserJet 1000=HP LaserJet 4=3", Mappings())
+        ' An Add that the farm can't store leaves the row as it was.
+        Dim farm As String = Path.Combine(Ui.Folder, "MetaFrameFarm.xml")
+        File.Move(farm, farm & ".away")
+        main.RadioButton1.Checked = True
+        main.lstSuggestedDriver.SelectedIndex = 0
+        Ui.Answer("OK", "OK")
+        main.cmdSuggestedAdd.PerformClick()
+        File.Move(farm & ".away", farm)
+        Assert.Equal("Error contacting MFCOM Server", Ui.Messages.Last())
+        Assert.Equal("HP LaserJet 4", main.lblConfiguredDriver.Text)
+        Assert.Equal("HP LaserJet 4", Module1.WorkingDrivers(2, 1))
         Ui.Messages.Clear()
 
         main.TreeView1.SelectedNode = main.TreeView1.Nodes(0).Nodes(1)
@@ -142,6 +153,36 @@ Public Class AnalysisTests
         Assert.Equal({"HP LaserJet 4L", "Samsung ML-1710 (PCL)"}, Tree(main))
         Assert.Equal({"HP LaserJet 4", "HP LaserJet 4000 Series PCL"}, Suggested(main))
         Assert.Equal(-1, Module1.NumberOfRemovedPrintDrivers)
+
+        ' Options' OK then still resets the list for a new analysis.
+        Ui.Answer(CType(Sub(f As Form) CType(f, frmPCOptions).cmdOK.PerformClick(), Action(Of Form)))
+        main.mnuPCMainToolsOptions.PerformClick()
+        Assert.Equal(0, main.TreeView1.Nodes.Count)
+        Assert.Equal("0 of 0 Failed Printer Drivers", main.sbarRight.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ThisRunsMappingsListEachAddedOneAndDeleteRemovesOnlyTheSelectedOne()
+        ' The same failed driver mapped for two platforms gives two rows with one client driver.
+        Dim main As frmPCMain = Ui.Analyse({"TSW2K01", "TSW2K301"}, "1107|HP LaserJet 1000")
+        For Each node As TreeNode In main.TreeView1.Nodes(0).Nodes
+            main.TreeView1.SelectedNode = node
+            main.RadioButton2.Checked = True
+            main.cbo2KCustomDriver.Text = "HP LaserJet 4"
+            main.cbo2K3CustomDriver.Text = "HP LaserJet 4"
+            Ui.Answer("OK")
+            main.cmdAddCustom.PerformClick()
+        Next
+        main.TabControl1.SelectedIndex = 1
+        Ui.Pump()
+        Assert.Equal({"Windows 2000", "Windows Server 2003"}, main.ListViewSessionMappings.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray())
+
+        main.ListViewSessionMappings.Items(0).Selected = True
+        Ui.Answer("OK")
+        main.cmdDeleteSessionMappings.PerformClick()
+        Assert.Equal({"HP LaserJet 1000=HP LaserJet 4=3"}, Mappings().Where(Function(m) m.StartsWith("HP LaserJet 1000=")).ToArray())
+        Assert.Equal({"Windows Server 2003"}, main.ListViewSessionMappings.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(2).Text).ToArray())
+        Assert.StartsWith("There have been 1 Printer Driver Mappings made since ", main.lblNumSessionMappings.Text)
     End Sub
 
     <Fact>

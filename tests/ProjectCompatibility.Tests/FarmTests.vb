@@ -26,6 +26,7 @@ Public Class FarmTests
                 <Mapping ClientDriver="Client One" ServerDriver="Drv A" Platform="1"/>
                 <Mapping ClientDriver="Client Two" ServerDriver="Drv B" Platform="3"/>
                 <Mapping ClientDriver="Client Three" ServerDriver="Drv C" Platform="2"/>
+                <Mapping ClientDriver="Client One" ServerDriver="Drv A" Platform="3"/>
             </Farm>
         farm.Save(FarmFile)
         Ui.WriteIni(servers)
@@ -63,10 +64,23 @@ Public Class FarmTests
         Dim main As frmPCMain = Start("ALPHA2K")
         main.TabControl1.SelectedIndex = 1
         Ui.Pump()
-        Assert.Equal({"Client One/Drv A", "Client Two/Drv B", "Client Three/Drv C"}, Rows(main.ListView2))
-        Assert.StartsWith("There were 3 Printer Driver Mappings found in the ", main.lblNumIMAMappings.Text)
+        Assert.Equal({"Client One/Drv A", "Client Two/Drv B", "Client Three/Drv C", "Client One/Drv A"}, Rows(main.ListView2))
+        Assert.StartsWith("There were 4 Printer Driver Mappings found in the ", main.lblNumIMAMappings.Text)
 
+        ' A farm that can't be reached keeps the dialog open with a message, and the row as it was.
         main.ListView2.Items(1).Selected = True
+        File.Move(FarmFile, FarmFile & ".away")
+        Ui.Answer(CType(Sub(f As Form)
+                            Dim edit As frmEditMapping = CType(f, frmEditMapping)
+                            edit.txtClientDrv.Text = "Client Two Edited"
+                            edit.cmdOK.PerformClick()
+                            edit.cmdCancel.PerformClick()
+                        End Sub, Action(Of Form)))
+        main.cmdEdit.PerformClick()
+        File.Move(FarmFile & ".away", FarmFile)
+        Assert.Equal({"Error contacting MFCOM Server"}, Ui.Messages)
+        Assert.Equal("Client Two", main.ListView2.Items(1).Text)
+
         Ui.Answer(CType(Sub(f As Form)
                             Dim edit As frmEditMapping = CType(f, frmEditMapping)
                             edit.txtClientDrv.Text = "Client Two Edited"
@@ -74,15 +88,21 @@ Public Class FarmTests
                         End Sub, Action(Of Form)))
         main.cmdEdit.PerformClick()
         Assert.Equal("Client Two Edited", main.ListView2.Items(1).Text)
-        Assert.Equal({"Client One/Drv A/1", "Client Three/Drv C/2", "Client Two Edited/Drv B/3"}, StoredMappings())
+        Assert.Equal({"Client One/Drv A/1", "Client Three/Drv C/2", "Client One/Drv A/3", "Client Two Edited/Drv B/3"}, StoredMappings())
 
+        ' Deleting the Windows Server 2003 mapping keeps the same names' Windows 2000 mapping.
         main.ListView2.Items(1).Selected = False
-        main.ListView2.Items(2).Selected = True
+        main.ListView2.Items(3).Selected = True
         Ui.Answer("OK")
         main.cmdDeleteIMAMappings.PerformClick()
-        Assert.Equal({"Client One/Drv A/1", "Client Two Edited/Drv B/3"}, StoredMappings())
-        Assert.Equal(2, main.ListView2.Items.Count)
-        Assert.StartsWith("There were 2 Printer Driver Mappings found in the ", main.lblNumIMAMappings.Text)
+        Assert.Equal({"Client One/Drv A/1", "Client Three/Drv C/2", "Client Two Edited/Drv B/3"}, StoredMappings())
+        Assert.Equal(3, main.ListView2.Items.Count)
+        Assert.StartsWith("There were 3 Printer Driver Mappings found in the ", main.lblNumIMAMappings.Text)
+        Dim inf As String = Path.Combine(Ui.Folder, "ima2k.inf")
+        File.Delete(inf)
+        Ui.Answer(Ui.FileDialogReply(main.SaveFileDialog1, inf))
+        main.mnuSaveAs2KWTSUPRN.PerformClick()
+        Assert.Contains("""Client One"" = ""Drv A""", File.ReadAllLines(inf))
     End Sub
 
     <Fact>
@@ -129,6 +149,27 @@ Public Class FarmTests
         main.ctxmnu4.PerformClick()
         Assert.Equal({"You are required to enter a Client driver name."}, Ui.Messages)
         Assert.Contains("New Client/Drv B/3", StoredMappings())
+
+        ' A mapping the farm holds already is stored again for its platform, not a second time.
+        Ui.Answer(CType(Sub(f As Form)
+                            Dim add As frmEditDrvMapping = CType(f, frmEditDrvMapping)
+                            add.txtClientDrv.Text = "Client Two"
+                            add.cmdDrvOK.PerformClick()
+                        End Sub, Action(Of Form)))
+        main.ctxmnu4.PerformClick()
+        Assert.Equal(1, StoredMappings().Count(Function(m) m.StartsWith("Client Two/")))
+        Assert.Contains("Client Two/Drv B/3", StoredMappings())
+
+        File.Move(FarmFile, FarmFile & ".away")
+        Ui.Answer(CType(Sub(f As Form)
+                            Dim add As frmEditDrvMapping = CType(f, frmEditDrvMapping)
+                            add.txtClientDrv.Text = "Other Client"
+                            add.cmdDrvOK.PerformClick()
+                            add.cmdCancel.PerformClick()
+                        End Sub, Action(Of Form)))
+        main.ctxmnu4.PerformClick()
+        File.Move(FarmFile & ".away", FarmFile)
+        Assert.Equal("Error contacting MFCOM Server", Ui.Messages.Last())
 
         main.TabControl1.SelectedIndex = 1
         Ui.Pump()

@@ -61,6 +61,21 @@ Public Class UpdateTests
         Assert.DoesNotContain("You are running the current version of Project Compatibility", Ui.Messages)
     End Sub
 
+    <Fact>
+    Public Sub DownloadThatFailsPartwayIsReportedAndNotCalledUpdated()
+        ' The TSE file's count line understates its 30 mappings, so the progress bar overflows.
+        Dim tse() As String = Serve("pctsedb.inf", "2/12/2004", Enumerable.Range(1, 30).Select(Function(i) """Printer " & i & """ = ""HP LaserJet 4""").ToArray())
+        tse(0) = "1"
+        File.WriteAllLines(Path.Combine(Www, "pc", "pctsedb.inf"), tse.Concat({""}))
+        Serve("pc2kdb.inf", "2/12/2004", """HP DeskJet 690C"" = ""HP DeskJet 660C""")
+        Serve("pc2k3db.inf", "2/12/2004", """HP LaserJet 1000"" = ""HP LaserJet 1022""")
+        Update(Analysed("TSW2K01", 1106, "HP DeskJet 690C"))
+
+        Assert.Contains("Error: 5", Ui.Messages)
+        Assert.DoesNotContain("Windows NT 4.0 Terminal Server Edition (TSE) Mapping Database file Successfully updated!", Ui.Messages)
+        Assert.Contains("Windows 2000 Mapping Database file Successfully updated!", Ui.Messages)
+    End Sub
+
     ''' <summary>Writes a served database in the shipped format (count line, date, mappings, and the
     ''' empty line that ends the download) and returns the lines the program should store.</summary>
     Private Shared Function Serve(ByVal name As String, ByVal [date] As String, ByVal ParamArray mappings() As String) As String()
