@@ -1,11 +1,16 @@
 Imports MetaFrameCOM
+Imports Project_Compatibility.frmSplash
+Imports Microsoft.VisualBasic
+Imports Microsoft.Win32
+Imports System.Data.SqlClient
+Imports System.Net.Sockets
+Imports System.Security.Principal
+Imports System.security.permissions
+Imports System.Media
 
 Partial Public Class frmPCMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     ''''''''''''''''''''
     ' Routines Section

@@ -5,9 +5,6 @@ Imports System.Drawing
 
 Partial Public Class frmPCMain
     Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
-
-#End Region
 
 
     Private Sub mnuPCMainToolsOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPCMainToolsOptions.Click

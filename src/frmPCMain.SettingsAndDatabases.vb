@@ -11,8 +11,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class frmPCMain
 	Inherits System.Windows.Forms.Form
 
-#Region "Windows Form Designer generated code "
-#End Region
 
 	Private Sub LoadINI()
 

@@ -7,9 +7,6 @@ Imports System.DirectoryServices
 Partial Public Class frmPCMain
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     Private Sub mnuSaveAs2K3WTSUPRN_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSaveAs2K3WTSUPRN.Click
         Dim iResult As Int16

@@ -2,6 +2,10 @@ Option Strict Off
 Option Explicit On
 Imports MetaFrameCOM
 Imports System.DirectoryServices
+Imports ADODB
+Imports System.Security.Permissions
+Imports System.Security.Principal
+Imports System.Security.Cryptography
 
 Partial Public Class frmPCMain
 	Inherits System.Windows.Forms.Form
