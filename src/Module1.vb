@@ -7,13 +7,13 @@ Module Module1
     ''' Bounds are inclusive: (5000) gives 5001 slots, indices 0 to 5000.
     ''' </summary>
     Public W2K3Drivers(5000) As String
-    Public numberof2k3drivers As Integer
+    Public NumberOf2K3Drivers As Integer
     Public W2KDrivers(5000) As String
     Public NumberOf2KDrivers As Integer
     Public TSEDrivers(5000) As String
     Public NumberOfTSEDrivers As Integer
     Public pcUpgradeVersion As String
-    Public pcUpgradeVersion1 As String
+    Public pcUpgradeVersionNumber As String
     Public DBsUpdated As Boolean
     Public AllDBsUpdated As Boolean
     Public ServerEdit As String
@@ -67,8 +67,8 @@ Module Module1
     Public CompatMappings2K3Date As String
     Public NumberOf2K3CompatMappings As Integer
     Public CompatMappingsTSE(5000, 1) As String
-    Public CompatmappingsTSEDate As String
+    Public CompatMappingsTSEDate As String
     Public NumberOfTSECompatMappings As Integer
-    Public tbol As Boolean = False
+    Public PCDataFirstRecordRead As Boolean = False
 
 End Module

@@ -79,22 +79,22 @@ Partial Public Class frmPCMain
         Dim drivername As String
         Dim servername As String
 
-        Dim temp As Short
-        Dim temp1 As Short
+        Dim DriverIndex As Short
+        Dim ServerIndex As Short
 
         ' The driver comes from ListView1's selection and the server from lstServers' selection.
         ' MenuItem8 takes the server from cboServers instead.
-        temp = ListView1.SelectedIndices(0)
+        DriverIndex = ListView1.SelectedIndices(0)
         ' The prefix length matches the label: "Windows 2000" is 12 characters and "Windows Server
         ' 2003" is 19. Trim comes first so leading spaces in the column do not break the match.
-        If VB.Left(Trim(ListView1.Items(temp).SubItems(1).Text), 12) = "Windows 2000" Then
+        If VB.Left(Trim(ListView1.Items(DriverIndex).SubItems(1).Text), 12) = "Windows 2000" Then
             Me.lblNumOfPrintDrivers.Visible = False
             Me.GroupBox12.Visible = True
             Me.GroupBox13.Visible = False
             Me.ListView1.Visible = False
-            drivername = ListView1.Items(temp).Text
-            temp1 = lstServers.SelectedIndices(0)
-            servername = lstServers.Items(temp1).Text
+            drivername = ListView1.Items(DriverIndex).Text
+            ServerIndex = lstServers.SelectedIndices(0)
+            servername = lstServers.Items(ServerIndex).Text
             Me.GroupBox12.Text = drivername & " Windows 2000 Printer Driver Details"
             LoadDriverDetails(servername, drivername)
 
@@ -104,23 +104,23 @@ Partial Public Class frmPCMain
             Me.GroupBox13.Visible = True
             Me.GroupBox12.Visible = False
             Me.ListView1.Visible = False
-            drivername = ListView1.Items(temp).Text
-            temp1 = lstServers.SelectedIndices(0)
-            servername = lstServers.Items(temp1).Text
+            drivername = ListView1.Items(DriverIndex).Text
+            ServerIndex = lstServers.SelectedIndices(0)
+            servername = lstServers.Items(ServerIndex).Text
             Me.GroupBox13.Text = drivername & " Windows TSE Printer Driver Details"
             LoadTSEDriverDetails(servername, drivername)
         End If
         ' Keep this test after the If/Else above: a "Windows Server 2003" entry first takes the
         ' Else branch into the Version-2 panel, and this block then switches it to the Version-3
         ' panel and reloads it.
-        If VB.Left(Trim(ListView1.Items(temp).SubItems(1).Text), 19) = "Windows Server 2003" Then
+        If VB.Left(Trim(ListView1.Items(DriverIndex).SubItems(1).Text), 19) = "Windows Server 2003" Then
             Me.lblNumOfPrintDrivers.Visible = False
             Me.GroupBox12.Visible = True
             Me.GroupBox13.Visible = False
             Me.ListView1.Visible = False
-            drivername = ListView1.Items(temp).Text
-            temp1 = lstServers.SelectedIndices(0)
-            servername = lstServers.Items(temp1).Text
+            drivername = ListView1.Items(DriverIndex).Text
+            ServerIndex = lstServers.SelectedIndices(0)
+            servername = lstServers.Items(ServerIndex).Text
             Me.GroupBox12.Text = drivername & " Windows Server 2003 Printer Driver Details"
             LoadDriverDetails(servername, drivername)
 
@@ -152,17 +152,17 @@ Partial Public Class frmPCMain
         ' added in 1.0.1160.621 in response the the views screen shot in the design
         ' added in 1.0.1160.626 so that the view shows only drivers for the server that is clicked on
         Dim vResponse As VB.MsgBoxResult
-        Dim temp As Short
-        Dim temp1 As String
+        Dim ServerIndex As Short
+        Dim ServerName As String
         On Error Resume Next
 
-        temp = lstServers.SelectedIndices(0)
-        temp1 = lstServers.Items(temp).Text
+        ServerIndex = lstServers.SelectedIndices(0)
+        ServerName = lstServers.Items(ServerIndex).Text
 
         vResponse = VB.MsgBox("Are you sure you want to view all server drivers?", VB.MsgBoxStyle.YesNo)
         If vResponse = VB.MsgBoxResult.Yes Then    ' User chose Yes.
             ' Yes copies the selected server name into the combo. No leaves the combo unchanged.
-            cboServers.Text = temp1
+            cboServers.Text = ServerName
         End If
     End Sub
 
@@ -171,28 +171,28 @@ Partial Public Class frmPCMain
         Dim drivername As String
         Dim servername As String
 
-        Dim temp As Short
+        Dim DriverIndex As Short
 
 
-        temp = ListView1.SelectedIndices(0)
-        If VB.Left(Trim(ListView1.Items(temp).SubItems(1).Text), 12) = "Windows 2000" Then
+        DriverIndex = ListView1.SelectedIndices(0)
+        If VB.Left(Trim(ListView1.Items(DriverIndex).SubItems(1).Text), 12) = "Windows 2000" Then
             Me.lblNumOfPrintDrivers.Visible = False
             Me.GroupBox12.Visible = True
             Me.GroupBox13.Visible = False
             Me.ListView1.Visible = False
-            drivername = ListView1.Items(temp).Text
+            drivername = ListView1.Items(DriverIndex).Text
             ' The server name comes from the combo text, trimmed, rather than from a list
             ' selection.
             servername = Trim(cboServers.Text)
             Me.GroupBox12.Text = drivername & " Windows 2000 Printer Driver Details"
             LoadDriverDetails(servername, drivername)
         Else
-            If VB.Left(Trim(ListView1.Items(temp).SubItems(1).Text), 19) = "Windows Server 2003" Then
+            If VB.Left(Trim(ListView1.Items(DriverIndex).SubItems(1).Text), 19) = "Windows Server 2003" Then
                 Me.lblNumOfPrintDrivers.Visible = False
                 Me.GroupBox12.Visible = True
                 Me.GroupBox13.Visible = False
                 Me.ListView1.Visible = False
-                drivername = ListView1.Items(temp).Text
+                drivername = ListView1.Items(DriverIndex).Text
                 servername = Trim(cboServers.Text)
                 Me.GroupBox12.Text = drivername & " Windows Server 2003 Printer Driver Details"
                 LoadDriverDetails(servername, drivername)
@@ -201,7 +201,7 @@ Partial Public Class frmPCMain
                 Me.GroupBox13.Visible = True
                 Me.GroupBox12.Visible = False
                 Me.ListView1.Visible = False
-                drivername = ListView1.Items(temp).Text
+                drivername = ListView1.Items(DriverIndex).Text
                 servername = Trim(cboServers.Text)
                 Me.GroupBox13.Text = drivername & " Windows TSE Printer Driver Details"
                 LoadTSEDriverDetails(servername, drivername)
@@ -244,15 +244,15 @@ Partial Public Class frmPCMain
         Dim clickeditem As String
 
         Dim mypoint As New Point(e.X, e.Y)
-        Dim temp As Short
+        Dim ServerIndex As Short
         Select Case e.Button
             Case MouseButtons.Right
                 Try
                     ' The menu acts on the current selection, not on the item under the cursor.
                     ' With nothing selected, SelectedIndices(0) throws and the empty Catch shows
                     ' no menu.
-                    temp = lstServers.SelectedIndices(0)
-                    clickeditem = lstServers.Items(temp).Text
+                    ServerIndex = lstServers.SelectedIndices(0)
+                    clickeditem = lstServers.Items(ServerIndex).Text
                     If clickeditem <> "" Then
                         MenuItem3.Visible = True
                         ctxmnu2.Visible = True
@@ -274,12 +274,12 @@ Partial Public Class frmPCMain
         End If
 
         Dim mypoint As New Point(e.X, e.Y)
-        Dim temp As Short
+        Dim DriverIndex As Short
         Select Case e.Button
             Case MouseButtons.Right
                 Try
-                    temp = ListView1.SelectedIndices(0)
-                    clickeditem = ListView1.Items(temp).Text
+                    DriverIndex = ListView1.SelectedIndices(0)
+                    clickeditem = ListView1.Items(DriverIndex).Text
                     If clickeditem <> "" Then
                         MenuItem3.Visible = True
                         ctxmnu2.Visible = True
@@ -315,23 +315,23 @@ Partial Public Class frmPCMain
 
     Private Sub cmdSaveSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSaveSettings.Click
         Dim vResponse As VB.MsgBoxResult
-        Dim temp As String
-        ' Only the last checked radio's text ends up in temp. If none is checked, temp stays
+        Dim PolicyText As String
+        ' Only the last checked radio's text ends up in PolicyText. If none is checked, it stays
         ' Nothing and the message shows no driver choice.
         If rdoNativeOnly.Checked = True Then
-            temp = rdoNativeOnly.Text
+            PolicyText = rdoNativeOnly.Text
         End If
         If rdoUPDifNativeNotThere.Checked = True Then
-            temp = rdoUPDifNativeNotThere.Text
+            PolicyText = rdoUPDifNativeNotThere.Text
         End If
         If rdoUPDOnly.Checked = True Then
-            temp = rdoUPDOnly.Text
+            PolicyText = rdoUPDOnly.Text
         End If
         If rdoBoth.Checked = True Then
-            temp = rdoBoth.Text
+            PolicyText = rdoBoth.Text
         End If
         vResponse = VB.MsgBox("Click OK to configure the MetaFrame farm to auto-create " _
-            & "client printers using " & temp & ".", VB.MsgBoxStyle.OKCancel)
+            & "client printers using " & PolicyText & ".", VB.MsgBoxStyle.OKCancel)
 
         If vResponse = VB.MsgBoxResult.Ok Then    ' User chose OK.
 
@@ -383,14 +383,14 @@ Partial Public Class frmPCMain
             ' and the loop moves on to the next server.
             Try
                 Dim regBase As Microsoft.Win32.RegistryKey
-                Dim regHLM As Microsoft.Win32.RegistryKey
+                Dim regUPD As Microsoft.Win32.RegistryKey
                 regBase = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, pubMFServerName(i))
-                regHLM = regBase.OpenSubKey("SOFTWARE\Citrix\UniversalPrintDrivers", True)
+                regUPD = regBase.OpenSubKey("SOFTWARE\Citrix\UniversalPrintDrivers", True)
                 ' Writes and then deletes a throwaway value, which proves write and delete access
                 ' to this key without leaving anything behind.
-                regHLM.SetValue("PCTest", "test")
-                regHLM.DeleteValue("PCTest")
-                regHLM.Close()
+                regUPD.SetValue("PCTest", "test")
+                regUPD.DeleteValue("PCTest")
+                regUPD.Close()
                 regBase.Close()
             Catch
                 MsgBox(Err.Description, 0)
@@ -398,13 +398,13 @@ Partial Public Class frmPCMain
             End Try
             Try
                 Dim regBase As Microsoft.Win32.RegistryKey
-                Dim regHLM As Microsoft.Win32.RegistryKey
+                Dim regUPD As Microsoft.Win32.RegistryKey
                 regBase = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, pubMFServerName(i))
-                regHLM = regBase.OpenSubKey("SOFTWARE\Citrix\UniversalPrintDrivers", True)
+                regUPD = regBase.OpenSubKey("SOFTWARE\Citrix\UniversalPrintDrivers", True)
                 ' GetValue on a missing name returns Nothing without throwing, so this block fails
                 ' only when the remote open or OpenSubKey fails.
-                regHLM.GetValue("PCTest")
-                regHLM.Close()
+                regUPD.GetValue("PCTest")
+                regUPD.Close()
                 regBase.Close()
             Catch
                 VB.MsgBox(Err.Description)

@@ -21,7 +21,7 @@ Partial Public Class frmPCMain
         ' into cboNTCustomDriver and TSEDrivers, which is 1-based, so slot 0 stays unused.
         Dim MyNTFileHandle As String
 
-        Dim NoOfMatches, CurrentValue, ProgressBarCounter, CurrentRow As Int16
+        Dim ClosingQuotePosition, CurrentValue, ModelSectionState, CurrentRow As Int16
         ProgressBar1.Value = 1
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -51,23 +51,23 @@ Partial Public Class frmPCMain
                 LineFromTheFile = Trim(LineInput(MyNTFileHandle))
                 CurrentRow = CurrentRow + 1
 
-                ' ProgressBarCounter tracks the section: 0 before the model list, 1 inside it, 2
+                ' ModelSectionState tracks the section: 0 before the model list, 1 inside it, 2
                 ' at its end.
-                If LineFromTheFile = "; Model sections." Then ProgressBarCounter = 1
-                If LineFromTheFile = "; Previous Names" Then ProgressBarCounter = 2
+                If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
+                If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2
                 ' Exit Try still runs the Finally that closes the file. Execution then continues
                 ' at HideProgressBarInfo.
-                If ProgressBarCounter = 2 Then Exit Try
+                If ModelSectionState = 2 Then Exit Try
                 ' The search starts at position 5, so it skips the opening quote at position 1 and
                 ' finds the closing quote of a name like "ABCDEFG" = ....
-                NoOfMatches = InStr(5, LineFromTheFile, Chr(34))
+                ClosingQuotePosition = InStr(5, LineFromTheFile, Chr(34))
 
                 ' A closing quote at 9 gives Mid(line, 2, 7), the text between the quotes.
                 ' Requiring a position above 5 drops names shorter than four characters.
-                If NoOfMatches > 5 And ProgressBarCounter = 1 Then
-                    cboNTCustomDriver.Items.Add(Mid(LineFromTheFile, 2, NoOfMatches - 2))
+                If ClosingQuotePosition > 5 And ModelSectionState = 1 Then
+                    cboNTCustomDriver.Items.Add(Mid(LineFromTheFile, 2, ClosingQuotePosition - 2))
                     NumberOfTSEDrivers = NumberOfTSEDrivers + 1
-                    TSEDrivers(NumberOfTSEDrivers) = Mid(LineFromTheFile, 2, NoOfMatches - 2)
+                    TSEDrivers(NumberOfTSEDrivers) = Mid(LineFromTheFile, 2, ClosingQuotePosition - 2)
                     CurrentValue = CurrentValue + 1
                 End If
             Loop
@@ -90,7 +90,7 @@ Partial Public Class frmPCMain
     Private Sub Load2KCustomDropDown()
         Dim My2KFileHandle As String
 
-        Dim NoOfMatches, CurrentValue, ProgressBarCounter, CurrentRow As Int16
+        Dim ClosingQuotePosition, CurrentValue, ModelSectionState, CurrentRow As Int16
         ProgressBar1.Value = 1
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -117,15 +117,15 @@ Partial Public Class frmPCMain
                 LineFromTheFile = Trim(LineInput(My2KFileHandle))
                 CurrentRow = CurrentRow + 1
 
-                If LineFromTheFile = "; Model sections." Then ProgressBarCounter = 1
-                If LineFromTheFile = "; Previous Names" Then ProgressBarCounter = 2
-                If ProgressBarCounter = 2 Then Exit Try
-                NoOfMatches = InStr(5, LineFromTheFile, Chr(34))
+                If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
+                If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2
+                If ModelSectionState = 2 Then Exit Try
+                ClosingQuotePosition = InStr(5, LineFromTheFile, Chr(34))
 
-                If NoOfMatches > 5 And ProgressBarCounter = 1 Then
-                    cbo2KCustomDriver.Items.Add(Mid(LineFromTheFile, 2, NoOfMatches - 2))
+                If ClosingQuotePosition > 5 And ModelSectionState = 1 Then
+                    cbo2KCustomDriver.Items.Add(Mid(LineFromTheFile, 2, ClosingQuotePosition - 2))
                     NumberOf2KDrivers = NumberOf2KDrivers + 1
-                    W2KDrivers(NumberOf2KDrivers) = Mid(LineFromTheFile, 2, NoOfMatches - 2)
+                    W2KDrivers(NumberOf2KDrivers) = Mid(LineFromTheFile, 2, ClosingQuotePosition - 2)
                     CurrentValue = CurrentValue + 1
                 End If
             Loop
@@ -148,7 +148,7 @@ Partial Public Class frmPCMain
     Private Sub Load2K3CustomDropDown()
         Dim My2K3FileHandle As String
 
-        Dim ProgressBarCounter, CurrentRow As Int16
+        Dim ModelSectionState, CurrentRow As Int16
         ProgressBar1.Value = 1
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -163,10 +163,10 @@ Partial Public Class frmPCMain
         lblProgressBar.Refresh()
         lblProgressBar1.Refresh()
         Me.Refresh()
-        Dim TempPrinterName As String
-        Dim CurrentRowIndex, NoOfMatches As Int16
+        Dim LineFromTheFile As String
+        Dim CurrentRowIndex, ClosingQuotePosition As Int16
         CurrentRowIndex = 1
-        numberof2k3drivers = 0
+        NumberOf2K3Drivers = 0
         Me.Refresh()
 
         Try
@@ -175,18 +175,18 @@ Partial Public Class frmPCMain
 
             Do While Not EOF(My2K3FileHandle)
                 ProgressBar1.Value = CurrentRowIndex
-                TempPrinterName = Trim(LineInput(My2K3FileHandle))
+                LineFromTheFile = Trim(LineInput(My2K3FileHandle))
                 CurrentRow = CurrentRow + 1
 
-                If TempPrinterName = "; Model sections." Then ProgressBarCounter = 1
-                If TempPrinterName = "; Previous Names" Then ProgressBarCounter = 2
-                If ProgressBarCounter = 2 Then Exit Try
-                NoOfMatches = InStr(5, TempPrinterName, Chr(34))
+                If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
+                If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2
+                If ModelSectionState = 2 Then Exit Try
+                ClosingQuotePosition = InStr(5, LineFromTheFile, Chr(34))
 
-                If NoOfMatches > 5 And ProgressBarCounter = 1 Then
-                    cbo2K3CustomDriver.Items.Add(Mid(TempPrinterName, 2, NoOfMatches - 2))
+                If ClosingQuotePosition > 5 And ModelSectionState = 1 Then
+                    cbo2K3CustomDriver.Items.Add(Mid(LineFromTheFile, 2, ClosingQuotePosition - 2))
                     NumberOf2K3Drivers = NumberOf2K3Drivers + 1
-                    W2K3Drivers(NumberOf2K3Drivers) = Mid(TempPrinterName, 2, NoOfMatches - 2)
+                    W2K3Drivers(NumberOf2K3Drivers) = Mid(LineFromTheFile, 2, ClosingQuotePosition - 2)
                     CurrentRowIndex = CurrentRowIndex + 1
                 End If
             Loop
@@ -337,7 +337,7 @@ Partial Public Class frmPCMain
 
             Next
             NumberOfIMAMappings = TempCounter
-        Catch XX As Exception
+        Catch ex As Exception
 
         End Try
 

@@ -216,7 +216,7 @@ Partial Public Class frmPCMain
     ''' </summary>
     Private Sub LoadMFServersEventLogs()
         Dim Win_Server_Version As Object
-        Dim Objx As String
+        Dim WinNTVersion As String
         Dim objPrintDriver As String
         Dim ws_int As Short
         Dim MFServer As Object
@@ -240,25 +240,25 @@ Partial Public Class frmPCMain
         Try
 
 
-            Dim objSTCMOEventLogEntry As EventLogEntry
+            Dim objEventLogEntry As EventLogEntry
             ' object type collection
             NumberOfAllDrivers = -1
             For ws = 0 To NumberOfMFServers
-                Dim m_MFServer As IMetaFrameServer
+                Dim oMFServer As IMetaFrameServer
 
-                m_MFServer = CType(CreateObject("MetaFrameCOM.MetaFrameServer"), IMetaFrameServer)
-                m_MFServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, pubMFServerName(ws))
-                MFServer = CType(m_MFServer.WinServerObject, MetaFrameCOM.MetaFrameServer)
+                oMFServer = CType(CreateObject("MetaFrameCOM.MetaFrameServer"), IMetaFrameServer)
+                oMFServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, pubMFServerName(ws))
+                MFServer = CType(oMFServer.WinServerObject, MetaFrameCOM.MetaFrameServer)
 
                 ' Version "5.0" maps to code 1, "5.2" to code 3, and any other version to code 2.
                 ' The "5.2" test must follow the If/Else.
-                Objx = MFServer.WinNTVerMajor & "." & MFServer.WinNTVerMinor
-                If Objx = "5.0" Then
+                WinNTVersion = MFServer.WinNTVerMajor & "." & MFServer.WinNTVerMinor
+                If WinNTVersion = "5.0" Then
                     Win_Server_Version = 1
                 Else
                     Win_Server_Version = 2
                 End If
-                If Objx = "5.2" Then
+                If WinNTVersion = "5.2" Then
                     Win_Server_Version = 3
                 End If
 
@@ -274,7 +274,7 @@ Partial Public Class frmPCMain
                 ' LaserJet 4 (PS))" yields "HP LaserJet 4 (PS)". With no match the name stays "",
                 ' and the row is rolled back below.
                 Dim printerDriverRegex As Regex = New Regex("Printer driver: \((?<printerDriver>.*)\)")
-                For Each objSTCMOEventLogEntry In EventLog1.Entries
+                For Each objEventLogEntry In EventLog1.Entries
                     ' Raises Maximum as Value nears the live entry count, because setting Value
                     ' above Maximum throws.
                     If ProgressBar1.Value + 2 = EventLog1.Entries.Count Then
@@ -283,18 +283,18 @@ Partial Public Class frmPCMain
                     ProgressBar1.Value = CType((ProgressBar1.Value + 1), Integer) 'Increment the value of a progress bar.
                     ' Which event ID reports a failed auto-created printer depends on the
                     ' platform: 1106 on code 1, 1107 on codes 1 and 3, and 1103 on code 2.
-                    If (objSTCMOEventLogEntry.EventID.Equals(1106) And Win_Server_Version = 1) Or _
-                            (objSTCMOEventLogEntry.EventID.Equals(1107) And (Win_Server_Version = 1 Or Win_Server_Version = 3)) Or _
-                            (objSTCMOEventLogEntry.EventID.Equals(1103) And Win_Server_Version = 2) Then
+                    If (objEventLogEntry.EventID.Equals(1106) And Win_Server_Version = 1) Or _
+                            (objEventLogEntry.EventID.Equals(1107) And (Win_Server_Version = 1 Or Win_Server_Version = 3)) Or _
+                            (objEventLogEntry.EventID.Equals(1103) And Win_Server_Version = 2) Then
 
 
                         objPrintDriver = ""
-                        Dim driverMatch As Match = printerDriverRegex.Match(objSTCMOEventLogEntry.Message)
+                        Dim driverMatch As Match = printerDriverRegex.Match(objEventLogEntry.Message)
                         If driverMatch.Success Then
                             objPrintDriver = driverMatch.Groups("printerDriver").Value
                         End If
 
-                        Dim add_Event As Boolean = False
+                        Dim driverAlreadyListed As Boolean = False
 
                         ' An existing row with the same trimmed, case-sensitive name and the same
                         ' platform code only gains this machine name. The Citrix PCL4 Universal
@@ -304,19 +304,19 @@ Partial Public Class frmPCMain
                             Dim ct As Integer
                             For ct = CInt(0) To CInt(NumberOfAllDrivers)
                                 If Trim(objPrintDriver) = "Citrix PCL4 Universal Driver" Then
-                                    add_Event = True
+                                    driverAlreadyListed = True
                                 End If
                                 If StrComp(Trim(objPrintDriver), Trim(AllDrivers(ct, 0)), CompareMethod.Binary) = 0 Then
                                     If AllDrivers(ct, 2) = Win_Server_Version Then
-                                        add_Event = True
-                                        AllDrivers(ct, 6) = AllDrivers(ct, 6) & ";" & objSTCMOEventLogEntry.MachineName
+                                        driverAlreadyListed = True
+                                        AllDrivers(ct, 6) = AllDrivers(ct, 6) & ";" & objEventLogEntry.MachineName
                                         Exit For
                                     End If
                                 End If
                             Next ct
                         End If
 
-                        If add_Event = False Then
+                        If driverAlreadyListed = False Then
                             ' Column 4 records the row's own index so that copies in
                             ' WorkingDrivers can write back. Column 6 builds up as ";SRV1;SRV2".
                             NumberOfAllDrivers = CType((NumberOfAllDrivers + 1), Short)
@@ -325,8 +325,8 @@ Partial Public Class frmPCMain
                             AllDrivers(NumberOfAllDrivers, 1) = ""
                             AllDrivers(NumberOfAllDrivers, 2) = CType(Win_Server_Version, String)
                             AllDrivers(NumberOfAllDrivers, 4) = CType(NumberOfAllDrivers, String)
-                            AllDrivers(NumberOfAllDrivers, 5) = CType(objSTCMOEventLogEntry.TimeGenerated, String)
-                            AllDrivers(NumberOfAllDrivers, 6) = ";" & objSTCMOEventLogEntry.MachineName
+                            AllDrivers(NumberOfAllDrivers, 5) = CType(objEventLogEntry.TimeGenerated, String)
+                            AllDrivers(NumberOfAllDrivers, 6) = ";" & objEventLogEntry.MachineName
                             ' An empty driver name is rolled back, so the next new driver reuses
                             ' and overwrites this slot.
                             If Trim(AllDrivers(NumberOfAllDrivers, 0)) = "" Then
@@ -336,7 +336,7 @@ Partial Public Class frmPCMain
                     End If
 
 
-                Next objSTCMOEventLogEntry
+                Next objEventLogEntry
 
             Next
         Catch ex As Exception

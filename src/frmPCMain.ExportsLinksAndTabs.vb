@@ -475,7 +475,7 @@ Partial Public Class frmPCMain
             End If
 
             ReloadFlag = False
-            fromPDLMainLoad()
+            LoadIMAMappingsTab()
             ' The total counts both the server mappings and the session mappings lists.
             sbarRight.Text = "0 of " & (ListView2.Items.Count + ListViewSessionMappings.Items.Count) & " IMA Mappings Selected"
             StatusBar1.Visible = True

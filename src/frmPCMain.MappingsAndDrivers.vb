@@ -12,22 +12,22 @@ Imports System.DirectoryServices
 Partial Public Class frmPCMain
     Inherits System.Windows.Forms.Form
 #Region " Add/Edit/Delete MetaFrame XP IMA Driver Mappings "
-    Private Sub ListView2_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
+    Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.SelectedIndexChanged
         On Error Resume Next
-        Dim One As Short
-        One = ListView2.SelectedIndices.Item(0)
+        Dim SelectedRow As Short
+        SelectedRow = ListView2.SelectedIndices.Item(0)
         ' The position is 1-based and the total spans both lists. The first of 3 IMA rows, with 2
         ' session rows, shows "1 of 5".
-        sbarRight.Text = CStr(One + 1) & " of " & CStr(ListView2.Items.Count + ListViewSessionMappings.Items.Count) & " IMA Mappings Selected"
+        sbarRight.Text = CStr(SelectedRow + 1) & " of " & CStr(ListView2.Items.Count + ListViewSessionMappings.Items.Count) & " IMA Mappings Selected"
     End Sub
 
-    Private Sub ListViewSessionMappings_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListViewSessionMappings.SelectedIndexChanged
+    Private Sub ListViewSessionMappings_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListViewSessionMappings.SelectedIndexChanged
         On Error Resume Next
-        Dim One As Short
-        One = ListViewSessionMappings.SelectedIndices.Item(0)
+        Dim SelectedRow As Short
+        SelectedRow = ListViewSessionMappings.SelectedIndices.Item(0)
         ' Both lists are numbered as one sequence, with the IMA rows first. With 3 rows in
         ' ListView2 and 2 session rows, selecting session row 1 shows "5 of 5".
-        sbarRight.Text = CStr(One + 1 + ListView2.Items.Count) & " of " & CStr(ListView2.Items.Count + ListViewSessionMappings.Items.Count) & " IMA Mappings Selected"
+        sbarRight.Text = CStr(SelectedRow + 1 + ListView2.Items.Count) & " of " & CStr(ListView2.Items.Count + ListViewSessionMappings.Items.Count) & " IMA Mappings Selected"
     End Sub
 
     Private Sub cmdDeleteIMAMappings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteIMAMappings.Click
@@ -55,7 +55,7 @@ Partial Public Class frmPCMain
                 FoundFlag = False
                 ' Compacts IMAMappings in place. Every row but the selected one is copied down to
                 ' slot NewCounter. The selected list row index is also used as the array row, so
-                ' ListView2 and IMAMappings must stay in the same order, as fromPDLMainLoad builds
+                ' ListView2 and IMAMappings must stay in the same order, as LoadIMAMappingsTab builds
                 ' them.
                 For Counter2 = 0 To NumberOfIMAMappings
                     ' Only the selected row goes: the same names on another platform are another
@@ -112,14 +112,14 @@ Partial Public Class frmPCMain
             Dim ClientDriver As String
             Dim FoundFlag As Boolean
             Dim Counter1 As Short
-            Dim TempClientDriver As String
+            Dim ServerDriver As String
             Dim RowTag As Short
 
             ' The selection is read before the prompt. With no selection, the empty Catch skips
             ' both the prompt and the button refresh.
             ItemCounter = ListViewSessionMappings.SelectedIndices.Item(0)
             ClientDriver = ListViewSessionMappings.Items.Item(ItemCounter).Text
-            TempClientDriver = ListViewSessionMappings.Items.Item(ItemCounter).SubItems.Item(1).Text
+            ServerDriver = ListViewSessionMappings.Items.Item(ItemCounter).SubItems.Item(1).Text
             RowTag = ListViewSessionMappings.Items.Item(ItemCounter).Tag
             If MsgBox("Are you sure you to remove the selected Driver from the IMA?", MsgBoxStyle.OKCancel) = MsgBoxResult.Ok = True Then
                 FoundFlag = False
@@ -134,14 +134,14 @@ Partial Public Class frmPCMain
                         ' change here is copied into AllDrivers as well.
                         AllDrivers(CInt(WorkingDrivers(Counter1, 4)), 1) = ""
                         ' Status "1" keeps the row out of the session list the next time
-                        ' fromPDLMainLoad runs, because that method lists only status "2".
+                        ' LoadIMAMappingsTab runs, because that method lists only status "2".
                         WorkingDrivers(Counter1, 3) = "1"
                         AllDrivers(CInt(WorkingDrivers(Counter1, 4)), 3) = "1"
                         If FoundFlag = False Then
                             ListViewSessionMappings.Items.Item(ItemCounter).Remove()
                             FoundFlag = True
                         End If
-                        DeleteIMAMapping(ClientDriver, TempClientDriver, WorkingDrivers(Counter1, 2))
+                        DeleteIMAMapping(ClientDriver, ServerDriver, WorkingDrivers(Counter1, 2))
                     End If
                 Next Counter1
             End If
@@ -161,9 +161,9 @@ Partial Public Class frmPCMain
     End Sub
 
     ''' <summary>
-    ''' Handles DoubleClick despite its name, and does the same work as cmdEdit_Click.
+    ''' Does the same work as cmdEdit_Click.
     ''' </summary>
-    Private Sub ListView2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
+    Private Sub ListView2_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListView2.DoubleClick
         Dim EditForm As New frmEditMapping
         On Error Resume Next
         Dim Item As Short
@@ -185,9 +185,9 @@ Partial Public Class frmPCMain
     End Sub
 
     ''' <summary>
-    ''' Handles DoubleClick despite its name, and does the same work as cmdEditSession_Click.
+    ''' Does the same work as cmdEditSession_Click.
     ''' </summary>
-    Private Sub ListViewSessionMappings_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListViewSessionMappings.DoubleClick
+    Private Sub ListViewSessionMappings_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListViewSessionMappings.DoubleClick
         Dim EditForm As New frmEditMapping
         On Error Resume Next
         Dim Item As Short
@@ -200,7 +200,7 @@ Partial Public Class frmPCMain
 
         EditForm.ShowDialog()
         EditForm.Dispose()
-        ' Session edits are applied only while ChangeFlag is True. fromPDLMainLoad clears the
+        ' Session edits are applied only while ChangeFlag is True. LoadIMAMappingsTab clears the
         ' flag, and the delete handlers set it.
         If ChangeFlag = True Then
             ListViewSessionMappings.Items.Item(Item).Text = ClientEdit
@@ -262,8 +262,8 @@ Partial Public Class frmPCMain
 
     End Sub
 
-    Private Sub fromPDLMainLoad()
-        Dim AllMappings As Short
+    Private Sub LoadIMAMappingsTab()
+        Dim MappingCounter As Short
         Dim ListItem As ListViewItem
         Dim ListViewArray(3) As String
 
@@ -275,40 +275,40 @@ Partial Public Class frmPCMain
         Me.ListView2.FullRowSelect = True
 
         ' When NumberOfIMAMappings is -1, the loop body never runs and ListView2 stays empty.
-        For AllMappings = 0 To NumberOfIMAMappings
-            ListViewArray(0) = IMAMappings(AllMappings, 0)
-            ListViewArray(1) = IMAMappings(AllMappings, 1)
-            Dim LVsubtemp As String = IMAMappings(AllMappings, 2)
-            If LVsubtemp = "1" Then
+        For MappingCounter = 0 To NumberOfIMAMappings
+            ListViewArray(0) = IMAMappings(MappingCounter, 0)
+            ListViewArray(1) = IMAMappings(MappingCounter, 1)
+            Dim MappingPlatform As String = IMAMappings(MappingCounter, 2)
+            If MappingPlatform = "1" Then
                 ListViewArray(2) = "Windows 2000"
-            ElseIf LVsubtemp = "2" Then
+            ElseIf MappingPlatform = "2" Then
                 ListViewArray(2) = "Windows NT"
-            ElseIf LVsubtemp = "3" Then
+            ElseIf MappingPlatform = "3" Then
                 ListViewArray(2) = "Windows Server 2003"
             End If
             ListItem = New ListViewItem(ListViewArray)
             Me.ListView2.Items.Add(ListItem)
-        Next AllMappings
+        Next MappingCounter
 
         'setup Session mapping listview
         Me.ListViewSessionMappings.View = System.Windows.Forms.View.Details
         Me.ListViewSessionMappings.FullRowSelect = True
-        Dim DateCounter As Short
+        Dim RowCounter As Short
         Dim TempListviewArray(3) As String
 
         'Read the working printer driver array to find drivers with status of  "2" changed but not synced to the IMA this session
-        For DateCounter = 0 To NumberOfWorkingDrivers
+        For RowCounter = 0 To NumberOfWorkingDrivers
             ' Trim lets a padded status value still match.
-            If Trim(WorkingDrivers(DateCounter, 3)) = "2" Then
-                TempListviewArray(0) = WorkingDrivers(DateCounter, 0)
-                TempListviewArray(1) = WorkingDrivers(DateCounter, 1)
-                Dim SessionSubItem As String
-                SessionSubItem = WorkingDrivers(DateCounter, 2)
-                If SessionSubItem = "1" Then
+            If Trim(WorkingDrivers(RowCounter, 3)) = "2" Then
+                TempListviewArray(0) = WorkingDrivers(RowCounter, 0)
+                TempListviewArray(1) = WorkingDrivers(RowCounter, 1)
+                Dim SessionPlatform As String
+                SessionPlatform = WorkingDrivers(RowCounter, 2)
+                If SessionPlatform = "1" Then
                     TempListviewArray(2) = "Windows 2000"
-                ElseIf SessionSubItem = "2" Then
+                ElseIf SessionPlatform = "2" Then
                     TempListviewArray(2) = "Windows NT"
-                ElseIf SessionSubItem = "3" Then
+                ElseIf SessionPlatform = "3" Then
                     TempListviewArray(2) = "Windows Server 2003"
                 End If
                 Dim ListItemTemp As ListViewItem
@@ -318,10 +318,10 @@ Partial Public Class frmPCMain
                 ' so list positions differ from array positions. For example, if only rows 0 and 2
                 ' have status "2", list row 1 carries Tag 2. The edit handlers find WorkingDrivers
                 ' rows through this Tag.
-                LI.Tag = DateCounter
+                LI.Tag = RowCounter
 
             End If
-        Next DateCounter
+        Next RowCounter
         'This enables the appropriate command lists
         If ListView2.Items.Count = 0 Then
             Me.cmdDeleteIMAMappings.Enabled = False
@@ -397,7 +397,7 @@ Partial Public Class frmPCMain
         Dim ServerDriver As MetaFrameCOM.IMetaFramePrinterDriver
         Dim objListItem As ListViewItem
         Dim ListViewArray() As String
-        Dim IMetaFrameFarm3 As MetaFrameCOM.IMetaFrameFarm3 = myFarm.WinFarmObject()
+        Dim objFarm3 As MetaFrameCOM.IMetaFrameFarm3 = myFarm.WinFarmObject()
         Dim Counter1 As Short = 0
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -406,7 +406,7 @@ Partial Public Class frmPCMain
         lblProgressBar.Visible = True
         ' Counter1 ends at Drivers.Count, which is the Maximum, so each Value assignment stays
         ' within the bar's range as long as the collection size does not change.
-        ProgressBar1.Maximum = IMetaFrameFarm3.Drivers.Count
+        ProgressBar1.Maximum = objFarm3.Drivers.Count
         lblProgressBar.Text = "Enumerating farm printer drivers."
         lblProgressBar.Refresh()
         lblProgressBar1.Refresh()
@@ -414,7 +414,7 @@ Partial Public Class frmPCMain
         'Process for printer drivers found in the farm.
         ReDim ListViewArray(2)
         Me.ListView1.Items.Clear()
-        For Each ServerDriver In IMetaFrameFarm3.Drivers
+        For Each ServerDriver In objFarm3.Drivers
             Counter1 += 1
             ProgressBar1.Value = Counter1
             ListViewArray(0) = ServerDriver.DriverName
@@ -445,20 +445,20 @@ Partial Public Class frmPCMain
         myServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, CType(ServerName, String))
         Dim objListItem As ListViewItem
         Dim ListViewArray() As String
-        Dim IMetaFrameServer3 As MetaFrameCOM.IMetaFrameServer3 = myServer.WinServerObject()
+        Dim objServer3 As MetaFrameCOM.IMetaFrameServer3 = myServer.WinServerObject()
         Dim Counter1 As Short = 0
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
         ProgressBar1.Visible = True
         lblProgressBar1.Visible = True
         lblProgressBar.Visible = True
-        ProgressBar1.Maximum = IMetaFrameServer3.PrinterDrivers.Count
+        ProgressBar1.Maximum = objServer3.PrinterDrivers.Count
         lblProgressBar.Text = "Enumerating server printer drivers."
         lblProgressBar.Refresh()
         lblProgressBar1.Refresh()
         ReDim ListViewArray(2)
         Me.ListView1.Items.Clear()
-        For Each ServerDriver In IMetaFrameServer3.PrinterDrivers
+        For Each ServerDriver In objServer3.PrinterDrivers
             Counter1 += 1
             ProgressBar1.Value = Counter1
             ListViewArray(0) = ServerDriver.DriverName
@@ -559,7 +559,7 @@ Partial Public Class frmPCMain
             SelectedDriver = ""
             ServerDriverCount = 0
             Dim Server As MetaFrameCOM.IMetaFrameServer
-            Dim IMetaFrameServer3 As MetaFrameCOM.IMetaFrameServer3
+            Dim objServer3 As MetaFrameCOM.IMetaFrameServer3
             Dim Index As Short = 0
             On Error Resume Next
             Index = ListView1.SelectedIndices.Item(0)
@@ -574,9 +574,9 @@ Partial Public Class frmPCMain
                 'Get all of the server info from the farm
                 myServer = CreateObject("MetaFrameCOM.MetaFrameServer")
                 myServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, Server.ServerName)
-                IMetaFrameServer3 = myServer.WinServerObject()
+                objServer3 = myServer.WinServerObject()
                 'Locate which servers the printer is running on
-                For Each Server_Driver In IMetaFrameServer3.PrinterDrivers
+                For Each Server_Driver In objServer3.PrinterDrivers
                     'If printer driver is on this server, increment the counter
                     If SelectedDriver = Server_Driver.DriverName Then
                         ' The count and the list grow once per matching driver entry, so a server

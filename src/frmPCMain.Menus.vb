@@ -88,43 +88,43 @@ Partial Public Class frmPCMain
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         Dim i As Short
-        Dim ErrNum As Integer
+        Dim FileNum As Integer
         'Get available file handle
-        ErrNum = FreeFile()
+        FileNum = FreeFile()
 
         If SaveFileDialog1.FileName = "" Then Exit Sub
         Try
             ' Append mode adds each report after any text already in the file. If writing fails
             ' partway, the lines written so far stay in it.
-            FileOpen(ErrNum, SaveFileDialog1.FileName, OpenMode.Append)
+            FileOpen(FileNum, SaveFileDialog1.FileName, OpenMode.Append)
 
             'Create the Executive Summary of the selected Farm
-            PrintLine(ErrNum, "Project Compatibility")
-            PrintLine(ErrNum, "Version 3.0")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "Executive Summary")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, ";Report generated on: " & Now)
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
+            PrintLine(FileNum, "Project Compatibility")
+            PrintLine(FileNum, "Version 3.0")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "Executive Summary")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, ";Report generated on: " & Now)
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
 
-            PrintLine(ErrNum, "Project Compatibility found " & NumberOfWorkingDrivers + 1 & " failed autocreated printers in the " & MFFarmName & " farm")
-            PrintLine(ErrNum, "====================================================================================================")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
+            PrintLine(FileNum, "Project Compatibility found " & NumberOfWorkingDrivers + 1 & " failed autocreated printers in the " & MFFarmName & " farm")
+            PrintLine(FileNum, "====================================================================================================")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
 
             'Present the driver availablity information of the selected farm
             For i = 0 To NumberOfWorkingDrivers
                 ' An entry whose target driver is blank or only spaces is still written, with a
                 ' leading semicolon like the timestamp line.
                 If Trim(WorkingDrivers(i, 1)) = "" Then
-                    PrintLine(ErrNum, ";""" & WorkingDrivers(i, 0) & """" & " = " & """" & WorkingDrivers(i, 1) & """")
+                    PrintLine(FileNum, ";""" & WorkingDrivers(i, 0) & """" & " = " & """" & WorkingDrivers(i, 1) & """")
                 Else
-                    PrintLine(ErrNum, """" & WorkingDrivers(i, 0) & """" & " = " & """" & WorkingDrivers(i, 1) & """")
+                    PrintLine(FileNum, """" & WorkingDrivers(i, 0) & """" & " = " & """" & WorkingDrivers(i, 1) & """")
                 End If
             Next
 
@@ -133,7 +133,7 @@ Partial Public Class frmPCMain
         Finally
             ' Finally runs after the error message as well, so the file number is released on
             ' every path.
-            FileClose(ErrNum)
+            FileClose(FileNum)
         End Try
     End Sub
 
@@ -236,71 +236,71 @@ Partial Public Class frmPCMain
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         Dim i As Short, j As Short, k As Short
-        Dim ErrNum As Integer
+        Dim FileNum As Integer
         'Get available file handle
-        ErrNum = FreeFile()
+        FileNum = FreeFile()
 
         If SaveFileDialog1.FileName = "" Then Exit Sub
         Try
-            FileOpen(ErrNum, SaveFileDialog1.FileName, OpenMode.Append)
+            FileOpen(FileNum, SaveFileDialog1.FileName, OpenMode.Append)
 
             'Create the header of the report
-            PrintLine(ErrNum, "Project Compatibility")
-            PrintLine(ErrNum, "Version 3.0")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "Report generated on: " & Now)
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "Please send comments and or suggestions to: feedback@mail.example")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "The following is a list all the printer driver mapping currently found in the " & MFFarmName)
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
+            PrintLine(FileNum, "Project Compatibility")
+            PrintLine(FileNum, "Version 3.0")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "Report generated on: " & Now)
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "Please send comments and or suggestions to: feedback@mail.example")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "The following is a list all the printer driver mapping currently found in the " & MFFarmName)
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
 
 
-            PrintLine(ErrNum, "Windows NT 4.0 Terminal Server Edition (TSE) - Mappings")
-            PrintLine(ErrNum, "========================================================================================")
+            PrintLine(FileNum, "Windows NT 4.0 Terminal Server Edition (TSE) - Mappings")
+            PrintLine(FileNum, "========================================================================================")
             'Present the driver availablity information of the selected farm
             For i = 0 To NumberOfIMAMappings
                 If IMAMappings(i, 2) = "2" AndAlso Not IMAMappings(i, 1) = "" Then
-                    PrintLine(ErrNum, """" & IMAMappings(i, 0) & """" & " = " & """" & IMAMappings(i, 1) & """")
+                    PrintLine(FileNum, """" & IMAMappings(i, 0) & """" & " = " & """" & IMAMappings(i, 1) & """")
                 End If
             Next
 
             For k = 0 To NumberOfWorkingDrivers
 
                 If WorkingDrivers(k, 2) = "2" AndAlso Not WorkingDrivers(k, 1) = "" Then
-                    PrintLine(ErrNum, """" & WorkingDrivers(k, 0) & """" & " = " & """" & WorkingDrivers(k, 1) & """")
+                    PrintLine(FileNum, """" & WorkingDrivers(k, 0) & """" & " = " & """" & WorkingDrivers(k, 1) & """")
                 End If
             Next
 
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "Microsoft Windows 2000 Terminal Services - Mappings")
-            PrintLine(ErrNum, "========================================================================================")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "Microsoft Windows 2000 Terminal Services - Mappings")
+            PrintLine(FileNum, "========================================================================================")
             'Present the driver availablity information of the selected farm
             For j = 0 To NumberOfIMAMappings
                 If IMAMappings(j, 2) = "1" AndAlso Not IMAMappings(j, 1) = "" Then
-                    PrintLine(ErrNum, """" & IMAMappings(j, 0) & """" & " = " & """" & IMAMappings(j, 1) & """")
+                    PrintLine(FileNum, """" & IMAMappings(j, 0) & """" & " = " & """" & IMAMappings(j, 1) & """")
                 End If
             Next
 
             For k = 0 To NumberOfWorkingDrivers
 
                 If WorkingDrivers(k, 2) = "1" AndAlso Not WorkingDrivers(k, 1) = "" Then
-                    PrintLine(ErrNum, """" & WorkingDrivers(k, 0) & """" & " = " & """" & WorkingDrivers(k, 1) & """")
+                    PrintLine(FileNum, """" & WorkingDrivers(k, 0) & """" & " = " & """" & WorkingDrivers(k, 1) & """")
                 End If
             Next
 
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "")
-            PrintLine(ErrNum, "Microsoft Windows Server 2003 Terminal Services - Mappings")
-            PrintLine(ErrNum, "========================================================================================")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "")
+            PrintLine(FileNum, "Microsoft Windows Server 2003 Terminal Services - Mappings")
+            PrintLine(FileNum, "========================================================================================")
             'Present the driver availablity information of the selected farm
             For i = 0 To NumberOfIMAMappings
                 If IMAMappings(i, 2) = "3" AndAlso Not IMAMappings(i, 1) = "" Then
-                    PrintLine(ErrNum, """" & IMAMappings(i, 0) & """" & " = " & """" & IMAMappings(i, 1) & """")
+                    PrintLine(FileNum, """" & IMAMappings(i, 0) & """" & " = " & """" & IMAMappings(i, 1) & """")
                 End If
             Next
 
@@ -308,14 +308,14 @@ Partial Public Class frmPCMain
 
                 If WorkingDrivers(k, 2) = "3" AndAlso Not WorkingDrivers(k, 1) = "" Then
 
-                    PrintLine(ErrNum, """" & WorkingDrivers(k, 0) & """" & " = " & """" & WorkingDrivers(k, 1) & """")
+                    PrintLine(FileNum, """" & WorkingDrivers(k, 0) & """" & " = " & """" & WorkingDrivers(k, 1) & """")
                 End If
             Next
 
         Catch
             MsgBox("Error Saving File, please verify you have access to the local drive", MsgBoxStyle.Critical)
         Finally
-            FileClose(ErrNum)
+            FileClose(FileNum)
         End Try
     End Sub
 

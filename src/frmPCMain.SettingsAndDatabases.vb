@@ -31,7 +31,7 @@ Partial Public Class frmPCMain
 			PCDriverDBFilename2K = Trim(LineInput(ReadPCConfigINI))
 			CompatMappings2KDate = Trim(LineInput(ReadPCConfigINI))
 			PCDriverDBFilenameTSE = Trim(LineInput(ReadPCConfigINI))
-			CompatmappingsTSEDate = Trim(LineInput(ReadPCConfigINI))
+			CompatMappingsTSEDate = Trim(LineInput(ReadPCConfigINI))
 			PCDriverDBFilename2K3 = Trim(LineInput(ReadPCConfigINI))
 			CompatMappings2K3Date = Trim(LineInput(ReadPCConfigINI))
 			MFFarmName = Trim(LineInput(ReadPCConfigINI))
@@ -123,7 +123,7 @@ Partial Public Class frmPCMain
 			PrintLine(PCSettingsINI, PCDriverDBFilename2K)
 			PrintLine(PCSettingsINI, CompatMappings2KDate)
 			PrintLine(PCSettingsINI, PCDriverDBFilenameTSE)
-			PrintLine(PCSettingsINI, CompatmappingsTSEDate)
+			PrintLine(PCSettingsINI, CompatMappingsTSEDate)
 			PrintLine(PCSettingsINI, PCDriverDBFilename2K3)
 			PrintLine(PCSettingsINI, CompatMappings2K3Date)
 			PrintLine(PCSettingsINI, MFFarmName)
@@ -214,7 +214,7 @@ Partial Public Class frmPCMain
 			'Load Progress
 			ProgressBar1.Maximum = Trim(LineInput(nFileNum))
 			' The second line is the file's date and is not a mapping record.
-			CompatmappingsTSEDate = Trim(LineInput(nFileNum)) 'Placed here because its the offset of the mappings create code.
+			CompatMappingsTSEDate = Trim(LineInput(nFileNum)) 'Placed here because its the offset of the mappings create code.
 
 
 			'Now Setup the Load Loop

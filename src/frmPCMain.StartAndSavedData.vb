@@ -8,8 +8,8 @@ Partial Public Class frmPCMain
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub mnuSaveAs2K3WTSUPRN_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSaveAs2K3WTSUPRN.Click
-        Dim iResult As Int16
+    Private Sub mnuSaveAs2K3WTSUPRN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSaveAs2K3WTSUPRN.Click
+        Dim intLoop As Int16
         Dim intFileNum As Object
         Dim intLineCount As Short
         Dim aryCommand() As String
@@ -48,25 +48,25 @@ Partial Public Class frmPCMain
                 PrintLine(intFileNum, ";")
 
                 ' The bound is inclusive because NumberOfWorkingDrivers is the highest index.
-                For iResult = 0 To NumberOfWorkingDrivers
+                For intLoop = 0 To NumberOfWorkingDrivers
                     ' Only rows whose column 2 holds "3" go into the Windows Server 2003 file;
                     ' every other row is skipped.
-                    If WorkingDrivers(iResult, 2) = "3" Then
+                    If WorkingDrivers(intLoop, 2) = "3" Then
                         ' A row with no mapped driver is still written, but behind a leading ";"
                         ' so the INF treats it as a comment and maps nothing.
-                        If Trim$(WorkingDrivers(iResult, 1)) = "" Then
-                            PrintLine(intFileNum, ";" & """" & WorkingDrivers(iResult, 0) & """" & " = " & """" & WorkingDrivers(iResult, 1) & """")
+                        If Trim$(WorkingDrivers(intLoop, 1)) = "" Then
+                            PrintLine(intFileNum, ";" & """" & WorkingDrivers(intLoop, 0) & """" & " = " & """" & WorkingDrivers(intLoop, 1) & """")
                         Else
-                            PrintLine(intFileNum, """" & WorkingDrivers(iResult, 0) & """" & " = " & """" & WorkingDrivers(iResult, 1) & """")
+                            PrintLine(intFileNum, """" & WorkingDrivers(intLoop, 0) & """" & " = " & """" & WorkingDrivers(intLoop, 1) & """")
                         End If
                     End If
                 Next
 
                 ' -1 means there are no IMA mappings, so the loop is skipped.
                 If NumberOfIMAMappings <> -1 Then
-                    For iResult = 0 To NumberOfIMAMappings
-                        If IMAMappings(iResult, 2) = "3" Then
-                            PrintLine(intFileNum, """" & IMAMappings(iResult, 0) & """" & " = " & """" & IMAMappings(iResult, 1) & """")
+                    For intLoop = 0 To NumberOfIMAMappings
+                        If IMAMappings(intLoop, 2) = "3" Then
+                            PrintLine(intFileNum, """" & IMAMappings(intLoop, 0) & """" & " = " & """" & IMAMappings(intLoop, 1) & """")
                         End If
                     Next
                 End If
@@ -84,9 +84,9 @@ Partial Public Class frmPCMain
     End Sub
 
     Private Sub MenuItem9_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem9.Click
-        Dim itmList As New frmListMFServers
+        Dim ServersForm As New frmListMFServers
 
-        itmList.ShowDialog()
+        ServersForm.ShowDialog()
 
     End Sub
 
@@ -293,11 +293,11 @@ Partial Public Class frmPCMain
             ' truncated record makes LineInput read past the end, which throws and lands in Catch.
             While Not EOF(intFileNum)
 
-                If tbol = True Then
+                If PCDataFirstRecordRead = True Then
                     AllDrivers(NumberOfAllDrivers, 0) = Trim$(LineInput(intFileNum))
                 Else
                     ' The first line was already read above, so for the first record it serves as
-                    ' column 0. Later records read column 0 here once tbol is True.
+                    ' column 0. Later records read column 0 here once PCDataFirstRecordRead is True.
                     AllDrivers(NumberOfAllDrivers, 0) = strData
                 End If
                 AllDrivers(NumberOfAllDrivers, 1) = Trim$(LineInput(intFileNum))
@@ -307,7 +307,7 @@ Partial Public Class frmPCMain
                 AllDrivers(NumberOfAllDrivers, 5) = Trim$(LineInput(intFileNum))
 
                 NumberOfAllDrivers = NumberOfAllDrivers + 1
-                tbol = True
+                PCDataFirstRecordRead = True
 
             End While
 
@@ -349,12 +349,12 @@ Partial Public Class frmPCMain
 
         ' Opens the administrator guide from the program folder in an Internet Explorer window
         ' through COM.
-        Dim isheei As New SHDocVw.InternetExplorer
-        Dim ss As String
-        isheei.Visible = True
+        Dim theIExplorerObject As New SHDocVw.InternetExplorer
+        Dim GuidePath As String
+        theIExplorerObject.Visible = True
         'sstartup path gets the startup path of the app.(bin path)
-        ss = Application.StartupPath & "\Project Compatibility Administrator Guide.pdf"
-        isheei.Navigate(ss)
+        GuidePath = Application.StartupPath & "\Project Compatibility Administrator Guide.pdf"
+        theIExplorerObject.Navigate(GuidePath)
 
     End Sub
 

@@ -279,20 +279,20 @@ Partial Public Class frmPCMain
 
                         End If
 
-                        Dim intFR As Short
+                        Dim intSelectedIndex As Short
                         ' A row is selected, as checked above.
-                        intFR = lstUPDServerValues.SelectedIndices(0)
+                        intSelectedIndex = lstUPDServerValues.SelectedIndices(0)
 
                         If strTempUPDs = "PCL4;PS" Then
-                            lstUPDServerValues.Items(intFR).SubItems(3).Text = "UPD1"
+                            lstUPDServerValues.Items(intSelectedIndex).SubItems(3).Text = "UPD1"
                         End If
 
                         If strTempUPDs = "PCL5c;PS" Then
-                            lstUPDServerValues.Items(intFR).SubItems(3).Text = "UPD2"
+                            lstUPDServerValues.Items(intSelectedIndex).SubItems(3).Text = "UPD2"
                         End If
 
                         If strTempUPDs = "PCL4;PCL5c;PS" Then
-                            lstUPDServerValues.Items(intFR).SubItems(3).Text = "UPD1 and UPD2"
+                            lstUPDServerValues.Items(intSelectedIndex).SubItems(3).Text = "UPD1 and UPD2"
                         End If
 
                         If strTempUPDs = "PS" Then
@@ -317,10 +317,10 @@ Partial Public Class frmPCMain
 
                     SetUPDSettings(lblSelectedServer.Text, "")
 
-                    Dim intFR2 As Short
-                    intFR2 = lstUPDServerValues.SelectedIndices(0)
+                    Dim intSelectedIndex As Short
+                    intSelectedIndex = lstUPDServerValues.SelectedIndices(0)
 
-                    lstUPDServerValues.Items(intFR2).SubItems(3).Text = "Windows Universal Print Driver is disabled"
+                    lstUPDServerValues.Items(intSelectedIndex).SubItems(3).Text = "Windows Universal Print Driver is disabled"
 
                 End If
 

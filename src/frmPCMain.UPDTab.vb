@@ -26,13 +26,13 @@ Partial Public Class frmPCMain
 
             FirstTimeRunUPD = False
 
-            Dim frmSplash As New frmSplash
+            Dim splashform As New frmSplash
 
-            frmSplash.Show()
+            splashform.Show()
             Me.Refresh()
 
-            frmSplash.Show()
-            frmSplash.Refresh()
+            splashform.Show()
+            splashform.Refresh()
 
             sbarRight.Text = ""
             sbarLeft.Text = ""
@@ -220,13 +220,13 @@ Partial Public Class frmPCMain
     End Sub
     Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        Dim frmSplash As New frmSplash
+        Dim splashform As New frmSplash
 
         ' Shown and refreshed so the splash paints before the long work starts.
-        frmSplash.Show()
+        splashform.Show()
         Me.Refresh()
-        frmSplash.Show()
-        frmSplash.Refresh()
+        splashform.Show()
+        splashform.Refresh()
 
         StatusBar1.Visible = False
 

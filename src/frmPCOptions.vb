@@ -11,11 +11,11 @@ Public Class frmPCOptions
 	Private Sub InitializeFarm()
 		Dim oFarmServer As MetaFrameCOM.IMetaFrameServer
 		Dim ListItem As System.Windows.Forms.ListViewItem
-		Dim Temp1 As Object
-        Dim Temp2 As String
+		Dim PlatformCode As Object
+        Dim WinNTVersion As String
         Dim oMFServer As MetaFrameCOM.IMetaFrameServer
 		Dim MetaFrameServer As MetaFrameCOM.MetaFrameServer
-		Dim Versions() As String
+		Dim ServerColumns() As String
 		Dim MyError As System.Exception
 
         Try
@@ -32,31 +32,31 @@ Public Class frmPCOptions
                 oMFServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, oFarmServer.ServerName)
                 MetaFrameServer = CType(oMFServer.WinServerObject, MetaFrameCOM.MetaFrameServer)
                 ' Builds "major.minor", for example 5 and 2 give "5.2".
-                Temp2 = MetaFrameServer.WinNTVerMajor & "." & MetaFrameServer.WinNTVerMinor
-                If Temp2 = "5.0" Then
-                    Temp1 = 1
+                WinNTVersion = MetaFrameServer.WinNTVerMajor & "." & MetaFrameServer.WinNTVerMinor
+                If WinNTVersion = "5.0" Then
+                    PlatformCode = 1
                 Else
-                    Temp1 = 2
+                    PlatformCode = 2
                 End If
                 ' This check runs after the If/Else, so 5.2 overrides the 2 set there. Any version
                 ' other than 5.0 or 5.2 ends up as 2 and is shown as Windows NT.
-                If Temp2 = "5.2" Then
-                    Temp1 = 3
+                If WinNTVersion = "5.2" Then
+                    PlatformCode = 3
                 End If
 
                 ' Three slots (0 to 2), but only the name and platform columns are filled.
-                ReDim Versions(2)
-                Versions(0) = oFarmServer.ServerName
-                Select Case Temp1
+                ReDim ServerColumns(2)
+                ServerColumns(0) = oFarmServer.ServerName
+                Select Case PlatformCode
                     Case 1
-                        Versions(1) = "Windows 2000"
+                        ServerColumns(1) = "Windows 2000"
                     Case 2
-                        Versions(1) = "Windows NT"
+                        ServerColumns(1) = "Windows NT"
                     Case 3
-                        Versions(1) = "Windows Server 2003"
+                        ServerColumns(1) = "Windows Server 2003"
                 End Select
 
-                ListItem = New System.Windows.Forms.ListViewItem(Versions)
+                ListItem = New System.Windows.Forms.ListViewItem(ServerColumns)
                 ' Every server starts selected, so OK without changes takes the whole farm.
                 ListItem.Selected = True
                 ListView1.Items.Add(ListItem)

@@ -13,7 +13,7 @@ Public Class frmPCUpgrade
 
         Dim sDownloadURL As String
         ' The file name joins the upgrade version to "pc", so version 5 downloads pc5.zip.
-        sDownloadURL = "http://www.vendor.example/pc/pc" & pcUpgradeVersion1 & ".zip"
+        sDownloadURL = "http://www.vendor.example/pc/pc" & pcUpgradeVersionNumber & ".zip"
 
         I_Explorer.Navigate(sDownloadURL)
 

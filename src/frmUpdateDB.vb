@@ -2,51 +2,51 @@ Public Class frmUpdateDB
 
     Private Sub Load2KDBFile()
         Dim File As Object
-        Dim call2KWebService As System.Net.WebClient
-        Dim call2STreamKDB As System.IO.Stream
-        Dim call2KStreamReader As System.IO.StreamReader
-        Dim t2KDBDate As String
+        Dim callWebService As System.Net.WebClient
+        Dim callStreamDB As System.IO.Stream
+        Dim callStreamReader As System.IO.StreamReader
+        Dim tDBDate As String
         Dim strStreamrec As String
-        Dim strCurrentDate2k As String
-        Dim strnumof2kdbMappings As String
+        Dim strCurrentDate As String
+        Dim strNumOfDBMappings As String
         Dim PCurl As String
         Me.ProgressBar1.Value = 0
         Try
             lblUpdating.Text = "Updating: Windows 2000 Database File"
             Me.Refresh()
             PCurl = "http://www.updates.example/pc/pc2kdb.inf"
-            call2KWebService = New System.Net.WebClient
-            call2STreamKDB = call2KWebService.OpenRead(PCurl)
-            call2KStreamReader = New System.IO.StreamReader(call2STreamKDB)
+            callWebService = New System.Net.WebClient
+            callStreamDB = callWebService.OpenRead(PCurl)
+            callStreamReader = New System.IO.StreamReader(callStreamDB)
             strStreamrec = ""
-            strnumof2kdbMappings = call2KStreamReader.ReadLine
-            Me.ProgressBar1.Maximum = CDbl(strnumof2kdbMappings) + 20
-            strStreamrec = call2KStreamReader.ReadLine
-            strCurrentDate2k = Module1.CompatMappings2KDate
-            t2KDBDate = strStreamrec
+            strNumOfDBMappings = callStreamReader.ReadLine
+            Me.ProgressBar1.Maximum = CDbl(strNumOfDBMappings) + 20
+            strStreamrec = callStreamReader.ReadLine
+            strCurrentDate = Module1.CompatMappings2KDate
+            tDBDate = strStreamrec
             lbl2KDBDate.Text = strStreamrec
-            If Trim(t2KDBDate) = Trim(strCurrentDate2k) Then
+            If Trim(tDBDate) = Trim(strCurrentDate) Then
                 MsgBox("The Windows 2000 printer driver mappings database is up to date.", MsgBoxStyle.Information)
                 Me.Button1.Enabled = False
-                call2STreamKDB.Close()
-                call2KStreamReader.Close()
+                callStreamDB.Close()
+                callStreamReader.Close()
                 Exit Sub
             Else
                 Module1.DBsUpdated = True
             End If
-            Me.lblNumOf2KMappingsInDB.Text = strnumof2kdbMappings
+            Me.lblNumOf2KMappingsInDB.Text = strNumOfDBMappings
             File = FreeFile()
             FileOpen(File, Module1.PCDriverDBFilename2K, OpenMode.Output)
-            PrintLine(File, strnumof2kdbMappings)
-            PrintLine(File, t2KDBDate)
-            strStreamrec = call2KStreamReader.ReadLine
+            PrintLine(File, strNumOfDBMappings)
+            PrintLine(File, tDBDate)
+            strStreamrec = callStreamReader.ReadLine
             Do While Len(strStreamrec) > 0
                 Me.ProgressBar1.Value = Me.ProgressBar1.Value + 1
                 PrintLine(File, strStreamrec)
-                strStreamrec = call2KStreamReader.ReadLine
+                strStreamrec = callStreamReader.ReadLine
             Loop
-            call2STreamKDB.Close()
-            call2KStreamReader.Close()
+            callStreamDB.Close()
+            callStreamReader.Close()
         Catch ex As Exception
             ' Any error leaves the file partial, so it is reported and no success is claimed.
             MsgBox("update2k database Error: " & Err.Description)
@@ -60,53 +60,53 @@ Public Class frmUpdateDB
     End Sub
     Private Sub LoadTSEDBFile()
         Dim File As Object
-        Dim call2KWebService As System.Net.WebClient
-        Dim call2STreamKDB As System.IO.Stream
-        Dim call2KStreamReader As System.IO.StreamReader
-        Dim t2KDBDate As String
+        Dim callWebService As System.Net.WebClient
+        Dim callStreamDB As System.IO.Stream
+        Dim callStreamReader As System.IO.StreamReader
+        Dim tDBDate As String
         Dim strStreamrec As String
-        Dim strCurrentDate2k As String
-        Dim strnumof2kdbMappings As Object
+        Dim strCurrentDate As String
+        Dim strNumOfDBMappings As Object
         Dim PCurl As String
         Me.ProgressBar1.Value = 0
         Try
             lblUpdating.Text = "Updating: Windows NT TSE Database File"
             Me.Refresh()
             PCurl = "http://www.updates.example/pc/pctsedb.inf"
-            call2KWebService = New System.Net.WebClient
-            call2STreamKDB = call2KWebService.OpenRead(PCurl)
-            call2KStreamReader = New System.IO.StreamReader(call2STreamKDB)
+            callWebService = New System.Net.WebClient
+            callStreamDB = callWebService.OpenRead(PCurl)
+            callStreamReader = New System.IO.StreamReader(callStreamDB)
             strStreamrec = ""
-            strStreamrec = call2KStreamReader.ReadLine
-            strnumof2kdbMappings = strStreamrec
+            strStreamrec = callStreamReader.ReadLine
+            strNumOfDBMappings = strStreamrec
             Me.ProgressBar1.Maximum = CDbl(strStreamrec) + 20
-            strStreamrec = call2KStreamReader.ReadLine
-            strCurrentDate2k = Module1.CompatmappingsTSEDate
-            t2KDBDate = strStreamrec
+            strStreamrec = callStreamReader.ReadLine
+            strCurrentDate = Module1.CompatMappingsTSEDate
+            tDBDate = strStreamrec
             lblTSEDBDate.Text = strStreamrec
-            If Trim(t2KDBDate) = Trim(strCurrentDate2k) Then
+            If Trim(tDBDate) = Trim(strCurrentDate) Then
                 MsgBox("The Windows NT 4.0 TSE printer driver mappings database is up to date.", MsgBoxStyle.Information)
                 Me.Button1.Enabled = False
                 Module1.DBsUpdated = False
-                call2STreamKDB.Close()
-                call2KStreamReader.Close()
+                callStreamDB.Close()
+                callStreamReader.Close()
                 Exit Sub
             Else
                 Module1.DBsUpdated = True
             End If
-            Me.lblNumOfTSEMappingsInDB.Text = strnumof2kdbMappings
+            Me.lblNumOfTSEMappingsInDB.Text = strNumOfDBMappings
             File = FreeFile()
             FileOpen(File, Module1.PCDriverDBFilenameTSE, OpenMode.Output)
             PrintLine(File, Me.lblNumOfTSEMappingsInDB.Text)
             PrintLine(File, strStreamrec)
-            strStreamrec = call2KStreamReader.ReadLine
+            strStreamrec = callStreamReader.ReadLine
             Do While Len(strStreamrec) > 0
                 Me.ProgressBar1.Value = Me.ProgressBar1.Value + 1
                 PrintLine(File, strStreamrec)
-                strStreamrec = call2KStreamReader.ReadLine
+                strStreamrec = callStreamReader.ReadLine
             Loop
-            call2STreamKDB.Close()
-            call2KStreamReader.Close()
+            callStreamDB.Close()
+            callStreamReader.Close()
         Catch ex As Exception
             MsgBox("Error: " & Err.Number)
             Module1.AllDBsUpdated = False
@@ -119,51 +119,51 @@ Public Class frmUpdateDB
     End Sub
     Private Sub Load2K3DBFile()
         Dim File As Object
-        Dim call2KWebService As System.Net.WebClient
-        Dim call2STreamKDB As System.IO.Stream
-        Dim call2KStreamReader As System.IO.StreamReader
-        Dim t2KDBDate As String
+        Dim callWebService As System.Net.WebClient
+        Dim callStreamDB As System.IO.Stream
+        Dim callStreamReader As System.IO.StreamReader
+        Dim tDBDate As String
         Dim strStreamrec As String
-        Dim strCurrentDate2k3 As String
-        Dim strNumOf2K3DBMappings As String
+        Dim strCurrentDate As String
+        Dim strNumOfDBMappings As String
         Dim PCurl As String
         Me.ProgressBar1.Value = 0
         Try
             lblUpdating.Text = "Updating: Windows Server 2003 Database File"
             Me.Refresh()
             PCurl = "http://www.updates.example/pc/pc2k3db.inf"
-            call2KWebService = New System.Net.WebClient
-            call2STreamKDB = call2KWebService.OpenRead(PCurl)
-            call2KStreamReader = New System.IO.StreamReader(call2STreamKDB)
+            callWebService = New System.Net.WebClient
+            callStreamDB = callWebService.OpenRead(PCurl)
+            callStreamReader = New System.IO.StreamReader(callStreamDB)
             strStreamrec = ""
-            strNumOf2K3DBMappings = call2KStreamReader.ReadLine
-            Me.ProgressBar1.Maximum = CDbl(strNumOf2K3DBMappings) + 10
-            strStreamrec = call2KStreamReader.ReadLine
-            strCurrentDate2k3 = Module1.CompatMappings2K3Date
-            t2KDBDate = strStreamrec
+            strNumOfDBMappings = callStreamReader.ReadLine
+            Me.ProgressBar1.Maximum = CDbl(strNumOfDBMappings) + 10
+            strStreamrec = callStreamReader.ReadLine
+            strCurrentDate = Module1.CompatMappings2K3Date
+            tDBDate = strStreamrec
             lbl2K3DBDate.Text = strStreamrec
-            If Trim(t2KDBDate) = Trim(strCurrentDate2k3) Then
+            If Trim(tDBDate) = Trim(strCurrentDate) Then
                 MsgBox("The Windows Server 2003 print driver mappings database is up to date.", MsgBoxStyle.Information)
                 Me.Button1.Enabled = False
-                call2KStreamReader.Close()
-                call2STreamKDB.Close()
+                callStreamReader.Close()
+                callStreamDB.Close()
                 Exit Sub
             Else
                 Module1.DBsUpdated = True
             End If
-            Me.lblNumOf2K3MappingsInDB.Text = strNumOf2K3DBMappings
+            Me.lblNumOf2K3MappingsInDB.Text = strNumOfDBMappings
             File = FreeFile()
             FileOpen(File, Module1.PCDriverDBFilename2K3, OpenMode.Output)
             PrintLine(File, lblNumOf2K3MappingsInDB.Text)
-            PrintLine(File, t2KDBDate)
-            strStreamrec = call2KStreamReader.ReadLine
+            PrintLine(File, tDBDate)
+            strStreamrec = callStreamReader.ReadLine
             Do While Len(strStreamrec) > 0
                 Me.ProgressBar1.Value = Me.ProgressBar1.Value + 1
                 PrintLine(File, strStreamrec)
-                strStreamrec = call2KStreamReader.ReadLine
+                strStreamrec = callStreamReader.ReadLine
             Loop
-            call2KStreamReader.Close()
-            call2STreamKDB.Close()
+            callStreamReader.Close()
+            callStreamDB.Close()
         Catch ex As Exception
             MsgBox("Error: " & Err.Description)
             Module1.AllDBsUpdated = False
@@ -176,9 +176,9 @@ Public Class frmUpdateDB
     End Sub
     Private Sub CheckForPCUpdates()
         Dim File As Object
-        Dim call2KWebService As System.Net.WebClient
-        Dim call2STreamVersion As System.IO.Stream
-        Dim call2KStreamReader As System.IO.StreamReader
+        Dim callWebService As System.Net.WebClient
+        Dim callStreamVersion As System.IO.Stream
+        Dim callStreamReader As System.IO.StreamReader
 
         Dim strCompatMappingsRec As String
         Dim PCurl As String
@@ -186,20 +186,20 @@ Public Class frmUpdateDB
             lblUpdating.Text = "Checking for Program Updates"
             Me.Refresh()
             PCurl = "http://www.updates.example/pc/pcversion3.inf"
-            call2KWebService = New System.Net.WebClient
-            call2STreamVersion = call2KWebService.OpenRead(PCurl)
-            call2KStreamReader = New System.IO.StreamReader(call2STreamVersion)
+            callWebService = New System.Net.WebClient
+            callStreamVersion = callWebService.OpenRead(PCurl)
+            callStreamReader = New System.IO.StreamReader(callStreamVersion)
             strCompatMappingsRec = ""
-            pcUpgradeVersion1 = call2KStreamReader.ReadLine
-            pcUpgradeVersion = "Version " & pcUpgradeVersion1
+            pcUpgradeVersionNumber = callStreamReader.ReadLine
+            pcUpgradeVersion = "Version " & pcUpgradeVersionNumber
             If Trim(pcUpgradeVersion) = PCBuildVersion Then
                 MsgBox("You are running the current version of Project Compatibility")
             Else
                 Dim PCUpgradeMessage As New frmPCUpgrade
                 PCUpgradeMessage.ShowDialog()
             End If
-            call2STreamVersion.Close()
-            call2KStreamReader.Close()
+            callStreamVersion.Close()
+            callStreamReader.Close()
 
         Catch ex As Exception
             If Err.Number = 5 Or Err.Number = 91 Then
@@ -227,7 +227,7 @@ Public Class frmUpdateDB
         Me.lblNumOf2KMappingsInDB.Text = CStr(Module1.NumberOf2KCompatMappings + 1)
         Me.lblNumOf2K3MappingsInDB.Text = CStr(Module1.NumberOf2K3CompatMappings + 1)
         Me.lbl2KDBDate.Text = Module1.CompatMappings2KDate
-        Me.lblTSEDBDate.Text = Module1.CompatmappingsTSEDate
+        Me.lblTSEDBDate.Text = Module1.CompatMappingsTSEDate
         Me.lbl2K3DBDate.Text = Module1.CompatMappings2K3Date
         Me.Refresh()
     End Sub
@@ -244,7 +244,7 @@ Public Class frmUpdateDB
         Me.lblNumOf2K3MappingsInDB.Text = CStr(Module1.NumberOf2K3CompatMappings + 1)
         Me.lbl2KDBDate.Text = Module1.CompatMappings2KDate
         Me.lbl2K3DBDate.Text = Module1.CompatMappings2K3Date
-        Me.lblTSEDBDate.Text = Module1.CompatmappingsTSEDate
+        Me.lblTSEDBDate.Text = Module1.CompatMappingsTSEDate
         Me.Refresh()
         CheckForPCUpdates()
         LoadTSEDBFile()
