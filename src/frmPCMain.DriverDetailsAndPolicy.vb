@@ -341,19 +341,17 @@ Partial Public Class frmPCMain
                 farm3 = VB.CreateObject("MetaFrameCOM.MetaFrameFarm", "")
                 farm3.Initialize(MetaFrameObjectType.MetaFrameWinFarmObject)
                 winFarm3 = farm3.WinFarmObject
-                ' The radios map to ACCPDriver as: native only 1, UPD only 2, UPD if native not
-                ' there 3, both 4. The order of these checks is not the numeric order.
                 If rdoNativeOnly.Checked = True Then
-                    winFarm3.ACCPDriver = 1
+                    winFarm3.ACCPDriver = MetaFrameACCPDriverClass.mfACCP_NativeOnly
                 End If
                 If rdoUPDifNativeNotThere.Checked = True Then
-                    winFarm3.ACCPDriver = 3
+                    winFarm3.ACCPDriver = MetaFrameACCPDriverClass.mfACCP_UniversalIfNativeNotPresent
                 End If
                 If rdoUPDOnly.Checked = True Then
-                    winFarm3.ACCPDriver = 2
+                    winFarm3.ACCPDriver = MetaFrameACCPDriverClass.mfACCP_UniversalOnly
                 End If
                 If rdoBoth.Checked = True Then
-                    winFarm3.ACCPDriver = 4
+                    winFarm3.ACCPDriver = MetaFrameACCPDriverClass.mfACCP_NativeAndUniversal
                 End If
             Catch
                 VB.MsgBox("Error contacting MFCOM Server")
@@ -369,9 +367,8 @@ Partial Public Class frmPCMain
             farm.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinFarmObject)
 
         Catch
-            ' Style 16 shows the message with the critical icon. The server checks below still
-            ' run.
-            MsgBox(Err.Description, 16)
+            ' The server checks below still run.
+            MsgBox(Err.Description, MsgBoxStyle.Critical)
             ' set a flag to bring up the options screen
             errorFound = True
         End Try
@@ -393,7 +390,7 @@ Partial Public Class frmPCMain
                 regUPD.Close()
                 regBase.Close()
             Catch
-                MsgBox(Err.Description, 0)
+                MsgBox(Err.Description, MsgBoxStyle.OkOnly)
                 errorFound = True
             End Try
             Try

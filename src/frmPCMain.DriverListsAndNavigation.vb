@@ -60,7 +60,7 @@ Partial Public Class frmPCMain
                 If ModelSectionState = 2 Then Exit Try
                 ' The search starts at position 5, so it skips the opening quote at position 1 and
                 ' finds the closing quote of a name like "ABCDEFG" = ....
-                ClosingQuotePosition = InStr(5, LineFromTheFile, Chr(34))
+                ClosingQuotePosition = InStr(5, LineFromTheFile, ControlChars.Quote)
 
                 ' A closing quote at 9 gives Mid(line, 2, 7), the text between the quotes.
                 ' Requiring a position above 5 drops names shorter than four characters.
@@ -73,7 +73,7 @@ Partial Public Class frmPCMain
             Loop
 
         Catch ex As Exception
-            MsgBox("Error Opening File - ntprinters.pc", 16)
+            MsgBox("Error Opening File - ntprinters.pc", MsgBoxStyle.Critical)
             HideProgressBarInfo()
             Exit Sub
         Finally
@@ -120,7 +120,7 @@ Partial Public Class frmPCMain
                 If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
                 If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2
                 If ModelSectionState = 2 Then Exit Try
-                ClosingQuotePosition = InStr(5, LineFromTheFile, Chr(34))
+                ClosingQuotePosition = InStr(5, LineFromTheFile, ControlChars.Quote)
 
                 If ClosingQuotePosition > 5 And ModelSectionState = 1 Then
                     cbo2KCustomDriver.Items.Add(Mid(LineFromTheFile, 2, ClosingQuotePosition - 2))
@@ -131,7 +131,7 @@ Partial Public Class frmPCMain
             Loop
 
         Catch ex As Exception
-            MsgBox("Error Opening File - 2kprinters.pc", 16)
+            MsgBox("Error Opening File - 2kprinters.pc", MsgBoxStyle.Critical)
             HideProgressBarInfo()
             Exit Sub
         Finally
@@ -181,7 +181,7 @@ Partial Public Class frmPCMain
                 If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
                 If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2
                 If ModelSectionState = 2 Then Exit Try
-                ClosingQuotePosition = InStr(5, LineFromTheFile, Chr(34))
+                ClosingQuotePosition = InStr(5, LineFromTheFile, ControlChars.Quote)
 
                 If ClosingQuotePosition > 5 And ModelSectionState = 1 Then
                     cbo2K3CustomDriver.Items.Add(Mid(LineFromTheFile, 2, ClosingQuotePosition - 2))
@@ -192,7 +192,7 @@ Partial Public Class frmPCMain
             Loop
 
         Catch ex As Exception
-            MsgBox("Error Opening File - 2k3printers.pc", 16)
+            MsgBox("Error Opening File - 2k3printers.pc", MsgBoxStyle.Critical)
             HideProgressBarInfo()
             Exit Sub
         Finally
@@ -402,11 +402,10 @@ Partial Public Class frmPCMain
             Exit Sub
         End If
 
-        Dim BatchDriverString As String = """" & lblFailedPrinter.Text & """" & " = " & """" & lstSuggestedDriver.SelectedItem & Chr(34)
+        Dim BatchDriverString As String = """" & lblFailedPrinter.Text & """" & " = " & """" & lstSuggestedDriver.SelectedItem & """"
 
-        ' A result of 1 is MsgBoxResult.Ok.
         If MsgBox("Are you sure you want to add: " & vbCr & vbCr & BatchDriverString & vbCr & vbCr & _
-                      " to the IMA Data Store?", MsgBoxStyle.OkCancel) = 1 Then
+                      " to the IMA Data Store?", MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
 
             If Trim(lblConfiguredDriver.Text) <> "" Then
                 If MsgBox("This Printer Driver already has a mapping. Are you sure you want to override?", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then

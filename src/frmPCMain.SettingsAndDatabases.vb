@@ -243,7 +243,7 @@ Partial Public Class frmPCMain
 
 				'Skip First Line base on record length 
 				'This works around the first line in the database is nothing more than the count of lines 
-				If Mid(sDataRecord, 1, 1) = Chr(34) Then 'This checks for a " in the first position as an indicator that these are real data lines
+				If Mid(sDataRecord, 1, 1) = ControlChars.Quote Then 'This checks for a " in the first position as an indicator that these are real data lines
 					'Update the Number Of Compatible Records to be incremented to the next record.
 					NumberOfTSECompatMappings = NumberOfTSECompatMappings + 1
 
@@ -257,7 +257,7 @@ Partial Public Class frmPCMain
 						' sComplete, and each later quote rewrites column 1. For the line "Printer
 						' A" = "Printer B", column 0 is Printer A. sComplete builds up to " =
 						' Printer B", and at the closing quote column 1 becomes Printer B.
-						If cCurrChar <> Chr(34) Then 'Keep Reading until the Next " is found...ie starts at position 2
+						If cCurrChar <> ControlChars.Quote Then 'Keep Reading until the Next " is found...ie starts at position 2
 							If bItem1Complete = False Then sEntry = sEntry & cCurrChar
 
 
@@ -424,7 +424,7 @@ Partial Public Class frmPCMain
 
 				'Skip First Line base on record length 
 				'This works around the first line in the database is nothing more than the count of lines 
-				If Mid(sDataRecord, 1, 1) = Chr(34) Then 'This checks for a " in the first position as an indicator that these are real data lines
+				If Mid(sDataRecord, 1, 1) = ControlChars.Quote Then 'This checks for a " in the first position as an indicator that these are real data lines
 					'Update the Number Of Compatible Records to be incremented to the next record.
 					NumberOf2KCompatMappings = NumberOf2KCompatMappings + 1
 
@@ -433,7 +433,7 @@ Partial Public Class frmPCMain
 						cCurrChar = Mid(sDataRecord, nCharCounter, 1)
 
 
-						If cCurrChar <> Chr(34) Then 'Keep Reading until the Next " is found...ie starts at position 2
+						If cCurrChar <> ControlChars.Quote Then 'Keep Reading until the Next " is found...ie starts at position 2
 							If bItem1Complete = False Then sEntry = sEntry & cCurrChar
 
 
@@ -602,7 +602,7 @@ Partial Public Class frmPCMain
 
 				'Skip First Line base on record length 
 				'This works around the first line in the database is nothing more than the count of lines 
-				If Mid(sDataRecord, 1, 1) = Chr(34) Then 'This checks for a " in the first position as an indicator that these are real data lines
+				If Mid(sDataRecord, 1, 1) = ControlChars.Quote Then 'This checks for a " in the first position as an indicator that these are real data lines
 					'Update the Number Of Compatible Records to be incremented to the next record.
 					NumberOf2K3CompatMappings = NumberOf2K3CompatMappings + 1
 
@@ -611,7 +611,7 @@ Partial Public Class frmPCMain
 						cCurrChar = Mid(sDataRecord, nCharCounter, 1)
 
 
-						If cCurrChar <> Chr(34) Then 'Keep Reading until the Next " is found...ie starts at position 2
+						If cCurrChar <> ControlChars.Quote Then 'Keep Reading until the Next " is found...ie starts at position 2
 							If bItem1Complete = False Then sEntry = sEntry & cCurrChar
 
 

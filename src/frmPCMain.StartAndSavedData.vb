@@ -98,9 +98,9 @@ Partial Public Class frmPCMain
         ' Trim is needed because the button text is later set with leading spaces to leave room
         ' for its image.
         If Trim(cmdStart.Text) = "Reload" Then
-            strMsg = "Click OK to proceed with reloading failed printer drivers from selected MetaFrame XP servers." + Chr(13) + Chr(13) + "Important! This could take a long time depending on the number of servers and the size of their respective Event Logs."
+            strMsg = "Click OK to proceed with reloading failed printer drivers from selected MetaFrame XP servers." + vbCr + vbCr + "Important! This could take a long time depending on the number of servers and the size of their respective Event Logs."
         Else
-            strMsg = "Click OK to proceed with analyzing MetaFrame XP servers for failed printer drivers." + Chr(13) + Chr(13) + "Important! This could take a long time depending on the number of servers and the size of their respective Event Logs."
+            strMsg = "Click OK to proceed with analyzing MetaFrame XP servers for failed printer drivers." + vbCr + vbCr + "Important! This could take a long time depending on the number of servers and the size of their respective Event Logs."
 
         End If
         If MsgBox(strMsg, MsgBoxStyle.OKCancel) = MsgBoxResult.OK Then
