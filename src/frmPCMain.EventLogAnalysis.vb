@@ -15,9 +15,9 @@ Partial Public Class frmPCMain
 
         ' Tags are the zero-based row numbers into WorkingDrivers set in PresentWorkingDrivers.
         ' The index is updated even when options have changed and the rest is skipped.
-        WorkingDriversIndex = CType(TreeView1.SelectedNode.Tag, Short)
+        WorkingDriversIndex = TreeView1.SelectedNode.Tag
 
-        If CType(OptionsChanged, Boolean) Then
+        If OptionsChanged Then
             Exit Sub
         End If
 
@@ -49,7 +49,7 @@ Partial Public Class frmPCMain
 
             ' Indexes and counts are zero-based last indexes, so both get +1. For example, index 0
             ' with NumberOfWorkingDrivers = 4 shows "1 of 5".
-            sbarRight.Text = CStr((WorkingDriversIndex + 1)) & " of " & CStr((NumberOfWorkingDrivers + 1)) & " Failed Printer Drivers  "
+            sbarRight.Text = WorkingDriversIndex + 1 & " of " & NumberOfWorkingDrivers + 1 & " Failed Printer Drivers  "
             lblConfiguredDriver.Text = (WorkingDrivers(WorkingDriversIndex, 1))
             SetButtons()
             SetDropDown()
@@ -63,7 +63,7 @@ Partial Public Class frmPCMain
         Dim Ct1 As Short
         Dim Driver_Already_Excepted As Boolean
 
-        If CType(MsgBox("Are you sure you want to remove the selected Printer Driver?", MsgBoxStyle.OKCancel), MsgBoxResult) = MsgBoxResult.OK Then
+        If MsgBox("Are you sure you want to remove the selected Printer Driver?", MsgBoxStyle.OKCancel) = MsgBoxResult.OK Then
             ' RemovedPrintDrivers is filled from index 0 up to NumberOfRemovedPrintDrivers. The
             ' counter is the last filled index, not a count.
             For Ct1 = 0 To NumberOfRemovedPrintDrivers
@@ -72,7 +72,7 @@ Partial Public Class frmPCMain
                 End If
             Next Ct1
             If Driver_Already_Excepted = False Then
-                NumberOfRemovedPrintDrivers = CType((NumberOfRemovedPrintDrivers + 1), Short)
+                NumberOfRemovedPrintDrivers = NumberOfRemovedPrintDrivers + 1
                 RemovedPrintDrivers(NumberOfRemovedPrintDrivers) = Trim(lblFailedPrinter.Text)
                 MsgBox("Printer Driver was removed successfully")
                 ' Rebuilding the working list drops the removed name, because CompareAllDrivers
@@ -149,11 +149,11 @@ Partial Public Class frmPCMain
             WorkingDrivers(WorkingDriversIndex, 1) = Destination_Driver
             ' Column 4 holds the driver's row number in AllDrivers. Writing the change there as
             ' well keeps it when CompareAllDrivers rebuilds WorkingDrivers.
-            AllDrivers(CType(WorkingDrivers(WorkingDriversIndex, 4), Integer), 1) = Destination_Driver
+            AllDrivers(WorkingDrivers(WorkingDriversIndex, 4), 1) = Destination_Driver
             ' Status "2" marks a custom mapping. PresentWorkingDrivers shows icon 2 for it only
             ' while column 1 is non-empty.
             WorkingDrivers(WorkingDriversIndex, 3) = "2"
-            AllDrivers(CType(WorkingDrivers(WorkingDriversIndex, 4), Integer), 3) = "2"
+            AllDrivers(WorkingDrivers(WorkingDriversIndex, 4), 3) = "2"
 
             cbo2KCustomDriver.Text = ""
             cboNTCustomDriver.Text = ""
@@ -223,7 +223,7 @@ Partial Public Class frmPCMain
 
         ' In the event the admin has changed settings we do not want to present any results
         ' this is an inherent miss-fire and will occur shortly
-        If CType(OptionsChanged, Boolean) Then
+        If OptionsChanged Then
             Exit Sub
         End If
 
@@ -246,9 +246,9 @@ Partial Public Class frmPCMain
             For ws = 0 To NumberOfMFServers
                 Dim oMFServer As IMetaFrameServer
 
-                oMFServer = CType(CreateObject("MetaFrameCOM.MetaFrameServer"), IMetaFrameServer)
+                oMFServer = CreateObject("MetaFrameCOM.MetaFrameServer")
                 oMFServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, pubMFServerName(ws))
-                MFServer = CType(oMFServer.WinServerObject, MetaFrameCOM.MetaFrameServer)
+                MFServer = oMFServer.WinServerObject
 
                 ' Version "5.0" maps to code 1, "5.2" to code 3, and any other version to code 2.
                 ' The "5.2" test must follow the If/Else.
@@ -268,7 +268,7 @@ Partial Public Class frmPCMain
                 ws_int = -1
                 EventLog1.MachineName = Trim(pubMFServerName(ws))
                 ProgressBar1.Value = 0
-                ProgressBar1.Maximum = CType(EventLog1.Entries.Count, Integer) ' Initialize the maximum number of the progress bar.
+                ProgressBar1.Maximum = EventLog1.Entries.Count ' Initialize the maximum number of the progress bar.
 
                 ' The greedy group keeps nested parentheses. For example, "Printer driver: (HP
                 ' LaserJet 4 (PS))" yields "HP LaserJet 4 (PS)". With no match the name stays "",
@@ -280,7 +280,7 @@ Partial Public Class frmPCMain
                     If ProgressBar1.Value + 2 = EventLog1.Entries.Count Then
                         ProgressBar1.Maximum += 1
                     End If
-                    ProgressBar1.Value = CType((ProgressBar1.Value + 1), Integer) 'Increment the value of a progress bar.
+                    ProgressBar1.Value = ProgressBar1.Value + 1 'Increment the value of a progress bar.
                     ' Which event ID reports a failed auto-created printer depends on the
                     ' platform: 1106 on code 1, 1107 on codes 1 and 3, and 1103 on code 2.
                     If (objEventLogEntry.EventID.Equals(1106) And Win_Server_Version = 1) Or _
@@ -302,7 +302,7 @@ Partial Public Class frmPCMain
                         ' exists.
                         If NumberOfAllDrivers > -1 Then
                             Dim ct As Integer
-                            For ct = CInt(0) To CInt(NumberOfAllDrivers)
+                            For ct = 0 To NumberOfAllDrivers
                                 If Trim(objPrintDriver) = "Citrix PCL4 Universal Driver" Then
                                     driverAlreadyListed = True
                                 End If
@@ -319,18 +319,18 @@ Partial Public Class frmPCMain
                         If driverAlreadyListed = False Then
                             ' Column 4 records the row's own index so that copies in
                             ' WorkingDrivers can write back. Column 6 builds up as ";SRV1;SRV2".
-                            NumberOfAllDrivers = CType((NumberOfAllDrivers + 1), Short)
-                            ws_int = CType((ws_int + 1), Short)
+                            NumberOfAllDrivers = NumberOfAllDrivers + 1
+                            ws_int = ws_int + 1
                             AllDrivers(NumberOfAllDrivers, 0) = objPrintDriver
                             AllDrivers(NumberOfAllDrivers, 1) = ""
-                            AllDrivers(NumberOfAllDrivers, 2) = CType(Win_Server_Version, String)
-                            AllDrivers(NumberOfAllDrivers, 4) = CType(NumberOfAllDrivers, String)
-                            AllDrivers(NumberOfAllDrivers, 5) = CType(objEventLogEntry.TimeGenerated, String)
+                            AllDrivers(NumberOfAllDrivers, 2) = Win_Server_Version
+                            AllDrivers(NumberOfAllDrivers, 4) = NumberOfAllDrivers
+                            AllDrivers(NumberOfAllDrivers, 5) = objEventLogEntry.TimeGenerated
                             AllDrivers(NumberOfAllDrivers, 6) = ";" & objEventLogEntry.MachineName
                             ' An empty driver name is rolled back, so the next new driver reuses
                             ' and overwrites this slot.
                             If Trim(AllDrivers(NumberOfAllDrivers, 0)) = "" Then
-                                NumberOfAllDrivers = CType((NumberOfAllDrivers - 1), Short)
+                                NumberOfAllDrivers = NumberOfAllDrivers - 1
                             End If
                         End If
                     End If
@@ -380,7 +380,7 @@ Partial Public Class frmPCMain
 
 
         ' Each pass returns early once options have changed, so stale results are never presented.
-        If CType(OptionsChanged, Boolean) Then
+        If OptionsChanged Then
             Exit Sub
         End If
 
@@ -397,7 +397,7 @@ Partial Public Class frmPCMain
                         ' help, so the driver is shown again.
                         If datelastimadrivercreated > datelastran Then
                             this_driver_already_mapped = False
-                            AllDrivers(ww, 3) = CStr(3)
+                            AllDrivers(ww, 3) = "3"
                             AllDrivers(ww, 1) = IMAMappings(ww_IMA, 1)
                             AllDrivers(ww, 2) = IMAMappings(ww_IMA, 2)
                         End If
@@ -412,7 +412,7 @@ Partial Public Class frmPCMain
                 End If
             Next ww_Removed
             If Not this_driver_already_mapped Then
-                NumberOfWorkingDrivers = CType((NumberOfWorkingDrivers + 1), Short)
+                NumberOfWorkingDrivers = NumberOfWorkingDrivers + 1
                 WorkingDrivers(NumberOfWorkingDrivers, 0) = AllDrivers(ww, 0)
                 WorkingDrivers(NumberOfWorkingDrivers, 1) = AllDrivers(ww, 1)
                 WorkingDrivers(NumberOfWorkingDrivers, 2) = AllDrivers(ww, 2)
@@ -432,7 +432,7 @@ Partial Public Class frmPCMain
     ''' </summary>
     Private Sub PresentWorkingDrivers()
 
-        If CType(OptionsChanged, Boolean) Then
+        If OptionsChanged Then
             Exit Sub
         End If
 
@@ -467,18 +467,18 @@ Partial Public Class frmPCMain
             ' failed again. A "2" row without a mapping is reset to "1" but keeps the default icon
             ' until the next rebuild.
             If typeOfDriver = "1" Then
-                TreeView1.Nodes(0).Nodes(CInt(ww)).ImageIndex = 1
-                TreeView1.Nodes(0).Nodes(CInt(ww)).SelectedImageIndex = 1
+                TreeView1.Nodes(0).Nodes(ww).ImageIndex = 1
+                TreeView1.Nodes(0).Nodes(ww).SelectedImageIndex = 1
             ElseIf typeOfDriver = "2" Then
                 If WorkingDrivers(ww, 1) <> "" Then
-                    TreeView1.Nodes(0).Nodes(CInt(ww)).ImageIndex = 2
-                    TreeView1.Nodes(0).Nodes(CInt(ww)).SelectedImageIndex = 2
+                    TreeView1.Nodes(0).Nodes(ww).ImageIndex = 2
+                    TreeView1.Nodes(0).Nodes(ww).SelectedImageIndex = 2
                 Else
                     WorkingDrivers(ww, 3) = "1"
                 End If
             ElseIf typeOfDriver = "3" Then
-                TreeView1.Nodes(0).Nodes(CInt(ww)).ImageIndex = 4
-                TreeView1.Nodes(0).Nodes(CInt(ww)).SelectedImageIndex = 4
+                TreeView1.Nodes(0).Nodes(ww).ImageIndex = 4
+                TreeView1.Nodes(0).Nodes(ww).SelectedImageIndex = 4
             End If
 
         Next ww
@@ -535,7 +535,7 @@ Partial Public Class frmPCMain
     Private Sub CompareAndPresentDriverList()
         Dim Ct3 As Integer
 
-        If CType(OptionsChanged, Boolean) Then
+        If OptionsChanged Then
             Exit Sub
         End If
 

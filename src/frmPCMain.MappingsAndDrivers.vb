@@ -132,11 +132,11 @@ Partial Public Class frmPCMain
                         WorkingDrivers(Counter1, 1) = ""
                         ' Column 4 holds the matching AllDrivers row index as a string, so each
                         ' change here is copied into AllDrivers as well.
-                        AllDrivers(CInt(WorkingDrivers(Counter1, 4)), 1) = ""
+                        AllDrivers(WorkingDrivers(Counter1, 4), 1) = ""
                         ' Status "1" keeps the row out of the session list the next time
                         ' LoadIMAMappingsTab runs, because that method lists only status "2".
                         WorkingDrivers(Counter1, 3) = "1"
-                        AllDrivers(CInt(WorkingDrivers(Counter1, 4)), 3) = "1"
+                        AllDrivers(WorkingDrivers(Counter1, 4), 3) = "1"
                         If FoundFlag = False Then
                             ListViewSessionMappings.Items.Item(ItemCounter).Remove()
                             FoundFlag = True
@@ -209,8 +209,8 @@ Partial Public Class frmPCMain
             ' row, so both arrays receive the same client and server values.
             WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 0) = ClientEdit
             WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 1) = ServerEdit
-            AllDrivers(CInt(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4)), 0) = ClientEdit
-            AllDrivers(CInt(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4)), 1) = ServerEdit
+            AllDrivers(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4), 0) = ClientEdit
+            AllDrivers(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4), 1) = ServerEdit
 
         End If
 
@@ -255,8 +255,8 @@ Partial Public Class frmPCMain
             ListViewSessionMappings.Items.Item(Item).SubItems.Item(2).Text = PlatformEdit
             WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 0) = ClientEdit
             WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 1) = ServerEdit
-            AllDrivers(CInt(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4)), 0) = ClientEdit
-            AllDrivers(CInt(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4)), 1) = ServerEdit
+            AllDrivers(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4), 0) = ClientEdit
+            AllDrivers(WorkingDrivers(ListViewSessionMappings.Items.Item(Item).Tag, 4), 1) = ServerEdit
 
         End If
 
@@ -442,7 +442,7 @@ Partial Public Class frmPCMain
         'Get all of the server info from the farm
         Dim ServerDriver As MetaFrameCOM.IMetaFramePrinterDriver
         Dim myServer As MetaFrameCOM.MetaFrameServer = CreateObject("MetaFrameCOM.MetaFrameServer")
-        myServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, CType(ServerName, String))
+        myServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, ServerName)
         Dim objListItem As ListViewItem
         Dim ListViewArray() As String
         Dim objServer3 As MetaFrameCOM.IMetaFrameServer3 = myServer.WinServerObject()

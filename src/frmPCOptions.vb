@@ -19,7 +19,7 @@ Public Class frmPCOptions
 		Dim MyError As System.Exception
 
         Try
-            farm = CType(CreateObject("MetaFrameCOM.MetaFrameFarm"), MetaFrameCOM.MetaFrameFarm)
+            farm = CreateObject("MetaFrameCOM.MetaFrameFarm")
             farm.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinFarmObject)
             lblMFSrvOptions.Text = "The following MetaFrame XP servers were found in the '" & farm.FarmName & "'  MetaFrame XP farm.  Please hold down on the 'Ctrl' key to select multiple servers."
             MFFarmName = farm.FarmName
@@ -28,9 +28,9 @@ Public Class frmPCOptions
             ListView1.FullRowSelect = True
 
             For Each oFarmServer In farm.Servers
-                oMFServer = CType(CreateObject("MetaFrameCOM.MetaFrameServer"), MetaFrameCOM.IMetaFrameServer)
+                oMFServer = CreateObject("MetaFrameCOM.MetaFrameServer")
                 oMFServer.Initialize(MetaFrameCOM.MetaFrameObjectType.MetaFrameWinSrvObject, oFarmServer.ServerName)
-                MetaFrameServer = CType(oMFServer.WinServerObject, MetaFrameCOM.MetaFrameServer)
+                MetaFrameServer = oMFServer.WinServerObject
                 ' Builds "major.minor", for example 5 and 2 give "5.2".
                 WinNTVersion = MetaFrameServer.WinNTVerMajor & "." & MetaFrameServer.WinNTVerMinor
                 If WinNTVersion = "5.0" Then
