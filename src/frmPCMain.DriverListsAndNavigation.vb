@@ -21,7 +21,7 @@ Partial Public Class frmPCMain
         ' into cboNTCustomDriver and TSEDrivers, which is 1-based, so slot 0 stays unused.
         Dim MyNTFileHandle As String
 
-        Dim ClosingQuotePosition, CurrentValue, ModelSectionState, CurrentRow As Int16
+        Dim ClosingQuotePosition, CurrentValue, ModelSectionState As Int16
         ProgressBar1.Value = 1
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -49,7 +49,6 @@ Partial Public Class frmPCMain
                 ProgressBar1.Value = CurrentValue
                 Dim LineFromTheFile As String
                 LineFromTheFile = Trim(LineInput(MyNTFileHandle))
-                CurrentRow = CurrentRow + 1
 
                 ' ModelSectionState tracks the section: 0 before the model list, 1 inside it, 2
                 ' at its end.
@@ -90,7 +89,7 @@ Partial Public Class frmPCMain
     Private Sub Load2KCustomDropDown()
         Dim My2KFileHandle As String
 
-        Dim ClosingQuotePosition, CurrentValue, ModelSectionState, CurrentRow As Int16
+        Dim ClosingQuotePosition, CurrentValue, ModelSectionState As Int16
         ProgressBar1.Value = 1
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -115,7 +114,6 @@ Partial Public Class frmPCMain
                 ProgressBar1.Value = CurrentValue
                 Dim LineFromTheFile As String
                 LineFromTheFile = Trim(LineInput(My2KFileHandle))
-                CurrentRow = CurrentRow + 1
 
                 If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
                 If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2
@@ -148,7 +146,7 @@ Partial Public Class frmPCMain
     Private Sub Load2K3CustomDropDown()
         Dim My2K3FileHandle As String
 
-        Dim ModelSectionState, CurrentRow As Int16
+        Dim ModelSectionState As Int16
         ProgressBar1.Value = 1
         lblProgressBar.Text = ""
         StatusBar1.ShowPanels = False
@@ -176,7 +174,6 @@ Partial Public Class frmPCMain
             Do While Not EOF(My2K3FileHandle)
                 ProgressBar1.Value = CurrentRowIndex
                 LineFromTheFile = Trim(LineInput(My2K3FileHandle))
-                CurrentRow = CurrentRow + 1
 
                 If LineFromTheFile = "; Model sections." Then ModelSectionState = 1
                 If LineFromTheFile = "; Previous Names" Then ModelSectionState = 2

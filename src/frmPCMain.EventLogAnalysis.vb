@@ -218,7 +218,6 @@ Partial Public Class frmPCMain
         Dim Win_Server_Version As Object
         Dim WinNTVersion As String
         Dim objPrintDriver As String
-        Dim ws_int As Short
         Dim MFServer As Object
 
         ' In the event the admin has changed settings we do not want to present any results
@@ -265,7 +264,6 @@ Partial Public Class frmPCMain
                 lblProgressBar.Text = "Analyzing " & pubMFServerName(ws) & "'s Event Log"
                 lblProgressBar.Refresh()
 
-                ws_int = -1
                 EventLog1.MachineName = Trim(pubMFServerName(ws))
                 ProgressBar1.Value = 0
                 ProgressBar1.Maximum = EventLog1.Entries.Count ' Initialize the maximum number of the progress bar.
@@ -320,7 +318,6 @@ Partial Public Class frmPCMain
                             ' Column 4 records the row's own index so that copies in
                             ' WorkingDrivers can write back. Column 6 builds up as ";SRV1;SRV2".
                             NumberOfAllDrivers = NumberOfAllDrivers + 1
-                            ws_int = ws_int + 1
                             AllDrivers(NumberOfAllDrivers, 0) = objPrintDriver
                             AllDrivers(NumberOfAllDrivers, 1) = ""
                             AllDrivers(NumberOfAllDrivers, 2) = Win_Server_Version

@@ -16,7 +16,6 @@ Partial Public Class frmPCMain
 
 		Dim ReadPCConfigINI As Short
 		Dim nArrayPosition As Short
-		Dim nCounter As Short
 
 
 		CursorWait()
@@ -105,7 +104,6 @@ Partial Public Class frmPCMain
 
 
 		Dim PCSettingsINI
-		Dim nCounter As Short
 		Dim nArrayPosition As Short
 
 
@@ -158,24 +156,14 @@ Partial Public Class frmPCMain
 
 		Dim nFileNum As Integer
 		Dim sDataRecord As String
-		Dim sIncomingRecord As String
-		Dim nSpacePointer As Integer
 		Dim nLenSDataRecord As Integer
-
-		Dim nRecordType As Integer
-
 
 		Dim cCurrChar As Char
 		Dim bItem1Complete As Boolean
 		Dim bItem2 As Boolean
-		Dim sDescription As String
 		Dim sEntry As String
 		Dim sComplete As String
-		Dim sDriverDescription As String
-		Dim sDriverType As String
-		Dim sDriverMfg As String
 
-		Dim nTempIntCounter As Integer
 		Dim nPBCounter As Short
 		Dim nCharCounter As Integer
 
@@ -230,9 +218,6 @@ Partial Public Class frmPCMain
 				'Initialize The String Variables & Counters for this Loop
 				sEntry = ""
 				sComplete = ""
-				sDriverDescription = ""
-				sDriverType = ""
-				sDriverMfg = ""
 				bItem1Complete = False
 				bItem2 = False
 
@@ -330,24 +315,14 @@ Partial Public Class frmPCMain
 
 		Dim nFileNum As Integer
 		Dim sDataRecord As String
-		Dim sIncomingRecord As String
-		Dim nSpacePointer As Integer
 		Dim nLenSDataRecord As Integer
-
-		Dim nRecordType As Integer
-
 
 		Dim cCurrChar As Char
 		Dim bItem1Complete As Boolean
 		Dim bItem2 As Boolean
-		Dim sDescription As String
 		Dim sEntry As String
 		Dim sComplete As String
-		Dim sDriverDescription As String
-		Dim sDriverType As String
-		Dim sDriverMfg As String
 
-		Dim nTempIntCounter As Integer
 		Dim nPBCounter As Short
 		Dim nCharCounter As Integer
 
@@ -411,9 +386,6 @@ Partial Public Class frmPCMain
 				'Initialize The String Variables & Counters for this Loop
 				sEntry = ""
 				sComplete = ""
-				sDriverDescription = ""
-				sDriverType = ""
-				sDriverMfg = ""
 				bItem1Complete = False
 				bItem2 = False
 
@@ -504,24 +476,14 @@ Partial Public Class frmPCMain
 
 		Dim nFileNum As Integer
 		Dim sDataRecord As String
-		Dim sIncomingRecord As String
-		Dim nSpacePointer As Integer
 		Dim nLenSDataRecord As Integer
-
-		Dim nRecordType As Integer
-
 
 		Dim cCurrChar As Char
 		Dim bItem1Complete As Boolean
 		Dim bItem2 As Boolean
-		Dim sDescription As String
 		Dim sEntry As String
 		Dim sComplete As String
-		Dim sDriverDescription As String
-		Dim sDriverType As String
-		Dim sDriverMfg As String
 
-		Dim nTempIntCounter As Integer
 		Dim nPBCounter As Short
 		Dim nCharCounter As Integer
 
@@ -589,9 +551,6 @@ Partial Public Class frmPCMain
 				'Initialize The String Variables & Counters for this Loop
 				sEntry = ""
 				sComplete = ""
-				sDriverDescription = ""
-				sDriverType = ""
-				sDriverMfg = ""
 				bItem1Complete = False
 				bItem2 = False
 

@@ -11,8 +11,6 @@ Partial Public Class frmPCMain
     Private Sub mnuSaveAs2K3WTSUPRN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSaveAs2K3WTSUPRN.Click
         Dim intLoop As Int16
         Dim intFileNum As Object
-        Dim intLineCount As Short
-        Dim aryCommand() As String
 
         SaveFileDialog1.Filter = "INF files (*.inf)|*.inf"
 
@@ -232,10 +230,6 @@ Partial Public Class frmPCMain
     Private Sub SavePCData()
         Dim intFileNum As Object
         Dim intLineCount As Short
-        Dim pathFileData As String
-
-        Dim aryCommand() As String
-
 
         intFileNum = FreeFile()
 
@@ -267,10 +261,8 @@ Partial Public Class frmPCMain
 
     Private Sub LoadPCData()
         Dim intFileNum As Object
-        Dim intLineCount As Short
         Dim strData As String
 
-        Dim aryCommand() As String
 
         intFileNum = FreeFile()
 

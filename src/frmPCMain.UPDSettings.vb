@@ -31,7 +31,6 @@ Partial Public Class frmPCMain
 
         End If
 
-        Dim strText As String
         ' Short indexes overflow once the list holds more than 32767 rows.
         Dim intIndex As Short
         Dim intIndex2 As Short

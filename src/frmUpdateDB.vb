@@ -180,7 +180,6 @@ Public Class frmUpdateDB
         Dim callStreamVersion As System.IO.Stream
         Dim callStreamReader As System.IO.StreamReader
 
-        Dim strCompatMappingsRec As String
         Dim PCurl As String
         Try
             lblUpdating.Text = "Checking for Program Updates"
@@ -189,7 +188,6 @@ Public Class frmUpdateDB
             callWebService = New System.Net.WebClient
             callStreamVersion = callWebService.OpenRead(PCurl)
             callStreamReader = New System.IO.StreamReader(callStreamVersion)
-            strCompatMappingsRec = ""
             pcUpgradeVersionNumber = callStreamReader.ReadLine
             pcUpgradeVersion = "Version " & pcUpgradeVersionNumber
             If Trim(pcUpgradeVersion) = PCBuildVersion Then
