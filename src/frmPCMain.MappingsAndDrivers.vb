@@ -40,9 +40,7 @@ Partial Public Class frmPCMain
             Dim MFServer As String
             Dim NewCounter As Short
 
-            ' The comparisons evaluate left to right, so the result is True only when OK is
-            ' clicked.
-            If MsgBox("Are you sure you to remove the selected Driver from the IMA?", MsgBoxStyle.OKCancel) = MsgBoxResult.Ok = True Then
+            If MsgBox("Are you sure you to remove the selected Driver from the IMA?", MsgBoxStyle.OKCancel) = MsgBoxResult.Ok Then
                 ChangeFlag = True
                 ' With nothing selected this throws, and the empty Catch ends the handler before
                 ' anything is deleted.
@@ -121,7 +119,7 @@ Partial Public Class frmPCMain
             ClientDriver = ListViewSessionMappings.Items.Item(ItemCounter).Text
             ServerDriver = ListViewSessionMappings.Items.Item(ItemCounter).SubItems.Item(1).Text
             RowTag = ListViewSessionMappings.Items.Item(ItemCounter).Tag
-            If MsgBox("Are you sure you to remove the selected Driver from the IMA?", MsgBoxStyle.OKCancel) = MsgBoxResult.Ok = True Then
+            If MsgBox("Are you sure you to remove the selected Driver from the IMA?", MsgBoxStyle.OKCancel) = MsgBoxResult.Ok Then
                 FoundFlag = False
                 ' Only the WorkingDrivers row behind the selected list item (its Tag) is cleared
                 ' and deleted from the store; a row of the same client driver on another platform
