@@ -262,7 +262,7 @@ Partial Public Class frmPCMain
 							If bItem1Complete = False Then
 								' The mapping array must have room for every quoted line in the
 								' file; lines not starting with a quote use no index.
-								CompatMappingsTSE(NumberOfTSECompatMappings, 0) = sEntry 'sDriverDescription
+								CompatMappingsTSE(NumberOfTSECompatMappings, 0) = sEntry
 								bItem1Complete = True
 							End If
 
@@ -425,7 +425,7 @@ Partial Public Class frmPCMain
 							If bItem1Complete = False Then
 								' The mapping array must have room for every quoted line in the
 								' file.
-								CompatMappings2K(NumberOf2KCompatMappings, 0) = sEntry 'sDriverDescription
+								CompatMappings2K(NumberOf2KCompatMappings, 0) = sEntry
 								bItem1Complete = True
 							End If
 
@@ -590,7 +590,7 @@ Partial Public Class frmPCMain
 							If bItem1Complete = False Then
 								' The mapping array must have room for every quoted line in the
 								' file.
-								CompatMappings2K3(NumberOf2K3CompatMappings, 0) = sEntry 'sDriverDescription
+								CompatMappings2K3(NumberOf2K3CompatMappings, 0) = sEntry
 								bItem1Complete = True
 							End If
 
